@@ -91,7 +91,7 @@ Public Module Common
     End Property
     Public ReadOnly Property CodeBase() As String
         Get
-            Return System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+            Return System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
         End Get
     End Property
     Public ReadOnly Property DataPath() As String

@@ -90,8 +90,8 @@ Public Class NotificationList
             oDataRowView(trNotification.City) = iDataRow.Item(trNotification.City).ToString
             oDataRowView(trNotification.UTC) = iDataRow.Item(trNotification.UTC).ToString
             oDataRowView(trNotification.Days) = iDataRow.Item(trNotification.Days).ToString
-            oDataRowView(trNotification.Date) = iDataRow.Item(trNotification.Date).ToString
-            oDataRowView(trNotification.Time) = iDataRow.Item(trNotification.Time).ToString
+            oDataRowView(trNotification.NotifyDate) = iDataRow.Item(trNotification.NotifyDate).ToString
+            oDataRowView(trNotification.NotifyTime) = iDataRow.Item(trNotification.NotifyTime).ToString
             oDataRowView(trNotification.Active) = iDataRow.Item(trNotification.Active).ToString
             oDataRowView(trNotification.Description) = iDataRow.Item(trNotification.Description).ToString
             oDataRowView.EndEdit()
@@ -109,8 +109,8 @@ Public Class NotificationList
             oDataRowView(trNotification.City) = iDataRow.Item(trNotification.City).ToString
             oDataRowView(trNotification.UTC) = iDataRow.Item(trNotification.UTC).ToString
             oDataRowView(trNotification.Days) = iDataRow.Item(trNotification.Days).ToString
-            oDataRowView(trNotification.Date) = iDataRow.Item(trNotification.Date).ToString
-            oDataRowView(trNotification.Time) = iDataRow.Item(trNotification.Time).ToString
+            oDataRowView(trNotification.NotifyDate) = iDataRow.Item(trNotification.NotifyDate).ToString
+            oDataRowView(trNotification.NotifyTime) = iDataRow.Item(trNotification.NotifyTime).ToString
             oDataRowView(trNotification.Active) = iDataRow.Item(trNotification.Active).ToString
             oDataRowView(trNotification.Description) = iDataRow.Item(trNotification.Description).ToString
             oDataRowView.EndEdit()
@@ -135,12 +135,12 @@ Public Class NotificationList
                 Case TimeCalculator.NotificationType.Daily.ToString.ToLower
                     ' Daily uses today's date with the stored time, and keeps only the time in
                     ' NotifyDateTime.
-                    odtmNotifyTime = CDate(Now.ToShortDateString + " " + CDate(oDataRowView(trNotification.Time).ToString).ToShortTimeString)
+                    odtmNotifyTime = CDate(Now.ToShortDateString + " " + CDate(oDataRowView(trNotification.NotifyTime).ToString).ToShortTimeString)
                     odtmNotifyTime = TimeCalculator.GetLocalTime(TimeCalculator.GetLocation(iCountryView, iCityView, CStr(oDataRowView(trNotification.City)), odtmNotifyTime), iHomeLocation, odtmNotifyTime)
                     oDataRowView(trNotification.NotifyDateTime) = odtmNotifyTime.ToShortTimeString
                 Case TimeCalculator.NotificationType.Yearly.ToString.ToLower
-                    odtmNotifyTime = CDate(oDataRowView(trNotification.Date))
-                    odtmNotifyTime = CDate(CDate(Now.Year & "," & odtmNotifyTime.Month & "," & odtmNotifyTime.Day).ToShortDateString + " " + CDate(oDataRowView(trNotification.Time)).ToShortTimeString)
+                    odtmNotifyTime = CDate(oDataRowView(trNotification.NotifyDate))
+                    odtmNotifyTime = CDate(CDate(Now.Year & "," & odtmNotifyTime.Month & "," & odtmNotifyTime.Day).ToShortDateString + " " + CDate(oDataRowView(trNotification.NotifyTime)).ToShortTimeString)
                     ' The comparison with Now uses the unconverted time, before GetLocalTime
                     ' shifts it to the home location.
                     If odtmNotifyTime < Now Then
@@ -150,12 +150,12 @@ Public Class NotificationList
                     oDataRowView(trNotification.NotifyDateTime) = odtmNotifyTime.ToShortDateString + " " + odtmNotifyTime.ToShortTimeString
                 Case TimeCalculator.NotificationType.OneTime.ToString.ToLower
                     ' A one-time entry keeps its stored date even when that date has passed.
-                    odtmNotifyTime = CDate(CDate(oDataRowView(trNotification.Date)).ToShortDateString + " " + CDate(oDataRowView(trNotification.Time)).ToShortTimeString)
+                    odtmNotifyTime = CDate(CDate(oDataRowView(trNotification.NotifyDate)).ToShortDateString + " " + CDate(oDataRowView(trNotification.NotifyTime)).ToShortTimeString)
                     odtmNotifyTime = TimeCalculator.GetLocalTime(TimeCalculator.GetLocation(iCountryView, iCityView, CStr(oDataRowView(trNotification.City)), odtmNotifyTime), iHomeLocation, odtmNotifyTime)
                     oDataRowView(trNotification.NotifyDateTime) = odtmNotifyTime.ToShortDateString + " " + odtmNotifyTime.ToShortTimeString
             End Select
-            oDataRowView(trNotification.LocalDate) = CDate(odtmNotifyTime.ToShortDateString)
-            oDataRowView(trNotification.LocalTime) = CDate(odtmNotifyTime.ToShortTimeString)
+            oDataRowView(trNotification.NotifyLocalDate) = CDate(odtmNotifyTime.ToShortDateString)
+            oDataRowView(trNotification.NotifyLocalTime) = CDate(odtmNotifyTime.ToShortTimeString)
             oDataRowView.EndEdit()
             oDataRowView = Nothing
         Next
