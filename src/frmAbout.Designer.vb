@@ -42,6 +42,7 @@ Partial Class frmAbout
         Me.txtDescription.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.txtDescription.Size = New System.Drawing.Size(230, 120)
         Me.txtDescription.TabIndex = 0
+        Me.txtDescription.TabStop = False
         '
         'frmAbout
         '

@@ -72,7 +72,8 @@ Public Class GEOCalculator
         For lPass As Integer = 1 To 2
             lMinutes = SunEventMinutes(iDate.Date, lMinutes, iLocation, iPosition, iAngle)
         Next
-        Return iDate.Date.AddMinutes(lMinutes).AddHours(GetTimeZone(iLocation, iDate.Date.AddHours(12)))
+        ' Times are given to the whole minute.
+        Return iDate.Date.AddMinutes(Math.Round(lMinutes + 60 * GetTimeZone(iLocation, iDate.Date.AddHours(12))))
     End Function
 
     ''' <summary>
