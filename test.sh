@@ -3,7 +3,7 @@
 # The tests open windows: run it where there is a display (xvfb-run ./test.sh on a machine without one).
 set -eo pipefail
 cd "$(dirname "$0")"
-dotnet build TalsaTor.sln -nologo -v q
+dotnet build TalsaTor.sln -nologo -v q -clp:ErrorsOnly
 packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')
 export MONO_IOMAP=all
 mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \

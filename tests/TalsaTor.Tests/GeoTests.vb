@@ -1,0 +1,78 @@
+''' <summary>
+''' Time zones, daylight saving, sun times, bearing and distance of the shipped cities, as
+''' TimeCalculator joins them to GEOCalculator (jobs 10, 11, 12, 16 and 17).
+''' </summary>
+Public Class GeoTests
+
+    <Fact>
+    Public Sub DaylightSavingFollowsTheCountryRule()
+        Dim lSummer As New Date(2026, 7, 1, 12, 0, 0)
+        Dim lWinter As New Date(2026, 1, 15, 12, 0, 0)
+        ' Northern rule: second Sunday of March to first Sunday of November.
+        Assert.Equal(-4.0, GEOCalculator.GetTimeZone(Place("New York", lSummer), lSummer))
+        Assert.Equal(-5.0, GEOCalculator.GetTimeZone(Place("New York", lWinter), lWinter))
+        ' Southern rule: first Sunday of October to first Sunday of April, across the new year.
+        Assert.True(GEOCalculator.IsDaylightTime(Place("Sydney", lWinter), lWinter))
+        Assert.Equal(11.0, GEOCalculator.GetTimeZone(Place("Sydney", lWinter), lWinter))
+        Assert.Equal(10.0, GEOCalculator.GetTimeZone(Place("Sydney", lSummer), lSummer))
+        ' A country without daylight saving, and a city that keeps none in a country that does.
+        Assert.Equal(5.5, GEOCalculator.GetTimeZone(Place("Mumbai", lSummer), lSummer))
+        Assert.Equal(-7.0, GEOCalculator.GetTimeZone(Place("Phoenix", lSummer), lSummer))
+    End Sub
+
+    <Fact>
+    Public Sub DSTDatesForOccurrenceLastAndDayNumber()
+        Assert.Equal(New Date(2026, 3, 8), CDate(TimeCalculator.GetDSTDate(TimeCalculator.GetDayLightSaving("3|Second|0"), 2026)))
+        Assert.Equal(New Date(2026, 11, 1), CDate(TimeCalculator.GetDSTDate(TimeCalculator.GetDayLightSaving("11|First|0"), 2026)))
+        Assert.Equal(New Date(2026, 3, 29), CDate(TimeCalculator.GetDSTDate(TimeCalculator.GetDayLightSaving("3|Last|0"), 2026)))
+        Assert.Equal(New Date(2026, 3, 27), CDate(TimeCalculator.GetDSTDate(TimeCalculator.GetDayLightSaving("3|27|0"), 2026)))
+    End Sub
+
+    <Fact>
+    Public Sub LocalTimeCrossesTheDateLineAndHalfHours()
+        Dim lEvening As New Date(2026, 12, 15, 20, 0, 0)
+        Assert.Equal(New Date(2026, 12, 16, 13, 0, 0), TimeCalculator.GetLocalTime(Place("Los Angeles", lEvening), Place("Tokyo", lEvening), lEvening))
+        Dim lMorning As New Date(2026, 1, 15, 9, 0, 0)
+        ' Adelaide keeps +09:30 and its summer time; St. John's keeps -03:30.
+        Assert.Equal(New Date(2026, 1, 16, 0, 30, 0), TimeCalculator.GetLocalTime(Place("New York", lMorning), Place("Adelaide", lMorning), lMorning))
+        Assert.Equal(New Date(2026, 1, 15, 18, 0, 0), TimeCalculator.GetLocalTime(Place("St. John's", lMorning), Place("Mumbai", lMorning), lMorning))
+    End Sub
+
+    <Fact>
+    Public Sub SunTimesMatchPublishedTimes()
+        ' New York on 21 June 2026: sun rise 5:25, mid day 12:57, sun set 20:31 (EDT).
+        Dim lDay As New Date(2026, 6, 21)
+        Dim lNewYork As GEOCalculator.Location = Place("New York", lDay)
+        AssertNear(lDay.AddHours(5).AddMinutes(25), TimeCalculator.GetTime(TimeCalculator.Position.SunRise, lNewYork, lDay).Time)
+        AssertNear(lDay.AddHours(12).AddMinutes(57), TimeCalculator.GetTime(TimeCalculator.Position.MidDay, lNewYork, lDay).Time)
+        AssertNear(lDay.AddHours(20).AddMinutes(31), TimeCalculator.GetTime(TimeCalculator.Position.SunSet, lNewYork, lDay).Time)
+        ' Civil twilight begins about half an hour before sun rise.
+        AssertNear(lDay.AddHours(4).AddMinutes(52), TimeCalculator.GetTime(TimeCalculator.Position.MT_Civil, lNewYork, lDay).Time)
+        Assert.False(TimeCalculator.GetTime(TimeCalculator.Position.SunRise, lNewYork, lDay).PersistingTwilight)
+    End Sub
+
+    <Fact>
+    Public Sub PolarDayGivesATimeAndPersistingTwilight()
+        Dim lSvalbard As New GEOCalculator.Location
+        lSvalbard.Region = "Norway"
+        lSvalbard.Name = "Longyearbyen"
+        lSvalbard.Latitude = 78.22
+        lSvalbard.Longitude = 15.65
+        lSvalbard.UTC = "+01:00"
+        Assert.True(TimeCalculator.GetTime(TimeCalculator.Position.SunRise, lSvalbard, New Date(2026, 6, 21)).PersistingTwilight)
+        Assert.True(TimeCalculator.GetTime(TimeCalculator.Position.SunSet, lSvalbard, New Date(2026, 12, 21)).PersistingTwilight)
+    End Sub
+
+    <Fact>
+    Public Sub BearingAndDistanceBetweenCities()
+        Dim lCalculator As New TimeCalculator
+        ' Great-circle figures for London to New York: 288.3 degrees and 5570 km.
+        Assert.InRange(lCalculator.GetDircetion(Place("London", Now), Place("New York", Now)), 288.2, 288.4)
+        Assert.InRange(lCalculator.GetDistance_Spherical_law(Place("London", Now), Place("New York", Now)), 5565.0, 5575.0)
+        Assert.Equal(0.0, lCalculator.GetDistance_Spherical_law(Place("Tokyo", Now), Place("Tokyo", Now)))
+    End Sub
+
+    Private Shared Sub AssertNear(ByVal iExpected As Date, ByVal iActual As Date)
+        Assert.InRange(iActual, iExpected.AddMinutes(-3), iExpected.AddMinutes(3))
+    End Sub
+End Class

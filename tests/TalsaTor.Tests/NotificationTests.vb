@@ -1,0 +1,138 @@
+''' <summary>
+''' Reminders: the notification table, its sync to home time, the day strings and the trial limit
+''' (jobs 17 to 20).
+''' </summary>
+Public Class NotificationTests
+
+    Private Shared Function NewRow(ByVal iView As DataView, ByVal iID As String, ByVal iType As TimeCalculator.NotificationType, ByVal iCity As String, ByVal iMoment As Date) As DataRow
+        Dim lRow As DataRow = iView.Table.NewRow
+        lRow("ID") = iID
+        lRow("Type") = iType.ToString
+        lRow("Category") = TimeCalculator.Category.NotifyMe
+        lRow("City") = iCity
+        lRow("UTC") = ""
+        lRow("Date") = iMoment.Date
+        lRow("Time") = CDate(iMoment.ToShortTimeString)
+        lRow("Active") = True
+        lRow("Days") = SELECT_DAY_STRING
+        lRow("Description") = "Call " & iCity
+        Return lRow
+    End Function
+
+    Private Shared Function NotifyMeView() As DataView
+        Return New DataView(New trNotification().Tables(trNotification.TableName), "Category=2", "ID", DataViewRowState.CurrentRows)
+    End Function
+
+    <Fact>
+    Public Sub RowsAreSetFoundDeletedSavedAndLoaded()
+        Dim lView As DataView = NotifyMeView()
+        Try
+            Dim lRow As DataRow = NewRow(lView, "Meeting", TimeCalculator.NotificationType.OneTime, "Tokyo", New Date(2030, 3, 10, 9, 0, 0))
+            Assert.True(NotificationList.IsNewEntry(lRow, lView))
+            Assert.True(NotificationList.SetNotification(lRow, lView) >= 0)
+            Assert.False(NotificationList.IsNewEntry(lRow, lView))
+            lRow("Description") = "Call again"
+            NotificationList.SetNotification(lRow, lView)
+            Assert.Equal(1, lView.Count)
+            Assert.True(NotificationList.Save(lView))
+
+            lView = New DataView(NotificationList.Load.Tables(trNotification.TableName), "Category=2", "ID", DataViewRowState.CurrentRows)
+            Dim lIndex As Integer = lView.Find("Meeting")
+            Assert.Equal("Call again", lView(lIndex)("Description"))
+            Assert.Equal(New Date(2030, 3, 10), CDate(lView(lIndex)("Date")))
+
+            Assert.Equal(-1, NotificationList.DeleteNotification("", lView))
+            NotificationList.DeleteNotification("Meeting", lView)
+            NotificationList.Save(lView)
+            Assert.Equal(0, NotificationList.Load.Tables(trNotification.TableName).Rows.Count)
+        Finally
+            Forget("NotificationList")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SyncronizeGivesEachTypeItsHomeTime()
+        Dim lView As DataView = NotifyMeView()
+        Dim lHome As GEOCalculator.Location = Place("Mumbai", Now)
+        NotificationList.SetNotification(NewRow(lView, "Daily", TimeCalculator.NotificationType.Daily, "Tokyo", Now.Date.AddHours(9)), lView)
+        NotificationList.SetNotification(NewRow(lView, "Yearly", TimeCalculator.NotificationType.Yearly, "Tokyo", Now.AddDays(-1)), lView)
+        ' 09:00 in Tokyo on 1 July is 20:00 on 30 June in New York, on summer time.
+        NotificationList.SetNotification(NewRow(lView, "OneTime", TimeCalculator.NotificationType.OneTime, "Tokyo", New Date(Now.Year, 7, 1, 9, 0, 0)), lView)
+        NotificationList.Syncronize(lView, CountryView, CityView, Place("New York", Now))
+        Assert.Equal(New Date(Now.Year, 6, 30), CDate(lView(lView.Find("OneTime"))("LocalDate")))
+        Assert.Equal(New Date(Now.Year, 6, 30, 20, 0, 0), CDate(lView(lView.Find("OneTime"))("NotifyDateTime")))
+        ' A yearly date already past this year moves on to next year.
+        Assert.True(CDate(lView(lView.Find("Yearly"))("NotifyDateTime")) > Now)
+
+        NotificationList.Syncronize(lView, CountryView, CityView, lHome)
+        ' Tokyo +09:00 to Mumbai +05:30, neither on summer time.
+        Assert.Equal(CDate("05:30").TimeOfDay, CDate(lView(lView.Find("Daily"))("LocalTime")).TimeOfDay)
+    End Sub
+
+    <Fact>
+    Public Sub DayStringsRoundTripAndDecideTheDay()
+        Main()
+        Dim lDays() As LinkLabel = Enumerable.Range(0, 7).Select(Function(i) New LinkLabel).ToArray
+        ' The labels run Monday to Sunday; the string runs Sunday first.
+        SetDayString("-1|0|0|0|0|0|-1", lDays(0), lDays(1), lDays(2), lDays(3), lDays(4), lDays(5), lDays(6))
+        Assert.Equal(DAY_SELECT_COLOR, lDays(6).BackColor)
+        Assert.Equal(DAY_UNSELECT_COLOR, lDays(0).BackColor)
+        lDays(0).BackColor = DAY_SELECT_COLOR
+        Dim lString As String = GetDayString(lDays(0), lDays(1), lDays(2), lDays(3), lDays(4), lDays(5), lDays(6))
+        Assert.Equal("-1|-1|0|0|0|0|-1", lString)
+        Assert.True(CBool(Invoke(Main, "IsNotifyMe", lString, DayOfWeek.Monday)))
+        Assert.False(CBool(Invoke(Main, "IsNotifyMe", lString, DayOfWeek.Tuesday)))
+    End Sub
+
+    <Fact>
+    Public Sub TrialAllowsTheFirstThreeAndHome()
+        Try
+            gIsTrialVersion = True
+            ' Notify Me counts the rows already there: a fourth is refused.
+            ApplyTrialLimitation(2, "three at most")
+            Assert.Equal("three at most", Assert.Throws(Of PocketPCException)(Sub() ApplyTrialLimitation(3, "three at most")).Message)
+            ' World Diary: the home city passes wherever it stands.
+            ApplyTrialLimitation("New York", "New York", 3, "first three")
+            Assert.Throws(Of PocketPCException)(Sub() ApplyTrialLimitation("New York", "Phoenix", 4, "first three"))
+            Assert.Throws(Of PocketPCException)(Sub() ApplyTrialLimitation("refused"))
+            gIsTrialVersion = False
+            ApplyTrialLimitation(9, "full version")
+        Finally
+            gIsTrialVersion = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OneTimeReminderFiresAtItsHomeMinuteAndIsRemoved()
+        Dim lMain As frmMain = Main()
+        Dim lHome As GEOCalculator.Location = Place("New York", Now)
+        SetField(lMain, "gHomeLocation", lHome)
+        Dim lTable As DataTable = CType(Field(lMain, "gNotificationSet"), DataSet).Tables(trNotification.TableName)
+        Dim lView As New DataView(lTable, "", "ID", DataViewRowState.CurrentRows)
+        Try
+            If Now.Second > 50 Then Threading.Thread.Sleep(11000)
+            ' The Tokyo time that is this very minute at home.
+            NotificationList.SetNotification(NewRow(lView, "Flight", TimeCalculator.NotificationType.OneTime, "Tokyo", TimeCalculator.GetLocalTime(lHome, Place("Tokyo", Now), Now)), lView)
+            Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
+            Using lDialogs As New Dialogs
+                Invoke(lMain, "NextTodayNotification")
+                Dim lUntil As Date = Now.AddSeconds(5)
+                Do While lView.Find("Flight") >= 0 AndAlso Now < lUntil
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(20)
+                Loop
+                Assert.Contains("Local Time: " & Now.ToShortTimeString, lDialogs.Shown(0))
+                Assert.StartsWith("Flight", lDialogs.Shown(1))
+                Assert.Contains("Call Tokyo", lDialogs.Shown(1))
+            End Using
+            Assert.Equal(-1, lView.Find("Flight"))
+            Assert.Equal(0, NotificationList.Load.Tables(trNotification.TableName).Rows.Count)
+            Using lDialogs As New Dialogs
+                Invoke(lMain, "NextTodayNotification")
+                Assert.Equal("No on hand notifications", lDialogs.Shown.Single)
+            End Using
+        Finally
+            Forget("NotificationList")
+        End Try
+    End Sub
+End Class
