@@ -22,18 +22,23 @@ Friend Class Dialogs
         For Each lForm As Form In Application.OpenForms.Cast(Of Form).ToList
             If gBefore.Contains(lForm) OrElse Not lForm.Modal OrElse Not lForm.Visible Then Continue For
             Dim lAnswer As Object = If(gAnswers.Count > 0, gAnswers.Dequeue, DialogResult.OK)
-            Dim lInput As TextBox = lForm.Controls.OfType(Of TextBox).FirstOrDefault
-            If lInput IsNot Nothing AndAlso TypeOf lAnswer Is String Then
+            If TypeOf lAnswer Is String Then
+                ' An input box: its prompt is noted and the answer typed in.
                 Shown.Add(lForm.Controls.OfType(Of Label).First.Text)
-                lInput.Text = CStr(lAnswer)
+                lForm.Controls.OfType(Of TextBox).First.Text = CStr(lAnswer)
                 lForm.DialogResult = DialogResult.OK
-            ElseIf lInput Is Nothing Then
+            Else
+                ' A message box's text, or what the boxes of any other window show.
                 Dim lText As Reflection.FieldInfo = lForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                Shown.Add(If(lText Is Nothing, lForm.Text, CStr(lText.GetValue(lForm))))
-                lForm.DialogResult = If(TypeOf lAnswer Is DialogResult, CType(lAnswer, DialogResult), DialogResult.OK)
+                Shown.Add(If(lText Is Nothing, String.Join("|", TextsOf(lForm)), CStr(lText.GetValue(lForm))))
+                lForm.DialogResult = CType(lAnswer, DialogResult)
             End If
         Next
     End Sub
+
+    Private Shared Function TextsOf(ByVal iParent As Control) As IEnumerable(Of String)
+        Return iParent.Controls.Cast(Of Control).SelectMany(Function(c) If(TypeOf c Is TextBox, {c.Text}, TextsOf(c)))
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         gTimer.Dispose()
