@@ -306,7 +306,9 @@ Public Class frmTimeTeller
         Try
             If cmbFunctionality.SelectedIndex = 0 Then
                 tmrClock.Enabled = True
-                ' The live clock always uses today, so the date picker is hidden in view 0.
+                ' The live clock always uses today, so the date picker is hidden in view 0 and
+                ' set back to today, which the DST flag is then read for.
+                dtpDate.Value = Now
                 dtpDate.Visible = False
             Else
                 tmrClock.Enabled = False

@@ -76,3 +76,112 @@ Public Class GeoTests
         Assert.InRange(iActual, iExpected.AddMinutes(-3), iExpected.AddMinutes(3))
     End Sub
 End Class
+
+''' <summary>
+''' The Time Teller, Time Converter, Direction Teller and World Clock screens (jobs 10, 11, 12, 17).
+''' </summary>
+Public Class ClockScreenTests
+
+    <Fact>
+    Public Sub TimeTellerDrawsEveryViewOfACity()
+        Try
+            Using lForm As New frmTimeTeller With {.Text = "Time Teller", .CityView = CityView(), .CountryView = CountryView(), .HomeLocation = Place("New York", Now)}
+                lForm.Show()
+                lForm.cmbCity.Text = "Adelaide"
+                lForm.cmbFunctionality.SelectedIndex = 1
+                lForm.dtpDate.Value = New Date(Now.Year, 1, 15)
+                ' Adelaide keeps summer time in January.
+                Assert.True(lForm.lblDST.Visible)
+                Using lDialogs As New Dialogs
+                    For Each lView As Integer In {2, 3, 4, 5, 6, 0}
+                        lForm.cmbFunctionality.SelectedIndex = lView
+                        lForm.Refresh()
+                    Next
+                    Assert.Empty(lDialogs.Shown)
+                End Using
+                ' The live clock is back on today.
+                Assert.Equal(Now.Date, lForm.dtpDate.Value.Date)
+                lForm.cmbFunctionality.SelectedIndex = 6
+                lForm.Close()
+            End Using
+            Using lForm As New frmTimeTeller With {.Text = "Time Teller", .CityView = CityView(), .CountryView = CountryView(), .HomeLocation = Place("New York", Now)}
+                lForm.Show()
+                Assert.Equal("Adelaide", lForm.cmbCity.Text)
+                Assert.Equal("Day/Night Hours", lForm.cmbFunctionality.Text)
+            End Using
+        Finally
+            Forget("Time Teller")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TimeConverterConvertsFromHomeAndBack()
+        Dim lHome As GEOCalculator.Location = Place("New York", Now)
+        Using lForm As New frmTimeConverter With {.Text = "Time Converter", .CityView = CityView(), .CountryView = CountryView(), .HomeLocation = lHome}
+            lForm.Show()
+            lForm.cmbFunctionality.SelectedIndex = 0
+            lForm.cmbCity.Text = "Tokyo"
+            lForm.dtpTime.Value = Now.Date.AddHours(9)
+            Assert.Equal(TimeCalculator.GetLocalTime(lHome, Place("Tokyo", Now), Now.Date.AddHours(9)), CDate(Field(lForm, "gTime")))
+            lForm.cmbFunctionality.SelectedIndex = 1
+            Assert.Equal(TimeCalculator.GetLocalTime(Place("Tokyo", Now), lHome, Now.Date.AddHours(9)), CDate(Field(lForm, "gTime")))
+            ' Mode 1 flags daylight saving for home.
+            Assert.Equal(GEOCalculator.IsDaylightTime(lHome, Now.Date.AddHours(9)), lForm.lblDST.Visible)
+            lForm.Close()
+        End Using
+        Forget("Time Converter")
+    End Sub
+
+    <Fact>
+    Public Sub DirectionTellerDrawsAndKeepsThePair()
+        Try
+            Using lForm As New frmDirectionTeller With {.Text = "Direction Teller", .CityTable = CType(Field(Main, "gCitySet"), DataSet).Tables("lkCity"), .CountryView = CountryView(), .HomeCity = "London"}
+                lForm.Show()
+                Assert.Equal("London", lForm.cmbFromCity.Text)
+                lForm.cmbToCity.Text = "New York"
+                Using lDialogs As New Dialogs
+                    lForm.Refresh()
+                    Assert.Empty(lDialogs.Shown)
+                End Using
+                lForm.Close()
+            End Using
+            Using lForm As New frmDirectionTeller With {.Text = "Direction Teller", .CityTable = CType(Field(Main, "gCitySet"), DataSet).Tables("lkCity"), .CountryView = CountryView(), .HomeCity = "Tokyo"}
+                lForm.Show()
+                Assert.Equal("London", lForm.cmbFromCity.Text)
+                Assert.Equal("New York", lForm.cmbToCity.Text)
+            End Using
+        Finally
+            Forget("Direction Teller")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WorldClockShowsFourCitiesAndKeepsTheirRows()
+        Dim lTable As DataTable = New trNotification().Tables(trNotification.TableName)
+        Dim lHome As GEOCalculator.Location = Place("New York", Now)
+        Try
+            gIsTrialVersion = True
+            Using lForm As New frmWorldClock With {.Text = "World Clock", .CountryView = CountryView(), .CityTable = CType(Field(Main, "gCitySet"), DataSet).Tables("lkCity"), .NotificationView = New DataView(lTable, "Category=1", "ID", DataViewRowState.CurrentRows), .HomeLocation = lHome}
+                Using lDialogs As New Dialogs
+                    lForm.Show()
+                    lForm.cmbClock2.Text = "Tokyo"
+                    Assert.Equal("Trail version does not allow to set notification.", lDialogs.Shown.Single)
+                End Using
+                Assert.False(lForm.chkNotify1.Enabled)
+                Assert.Equal(TimeCalculator.GetLocalTime(lHome, Place("Tokyo", Now), Now).ToShortDateString, lForm.lblLocalDate2.Text)
+                lForm.Close()
+            End Using
+            Assert.Equal(4, lTable.Select("Category=1").Length)
+            Assert.Equal("Tokyo", lTable.Select("ID='Clock2'")(0)("City"))
+            Using lForm As New frmWorldClock With {.Text = "World Clock", .CountryView = CountryView(), .CityTable = CType(Field(Main, "gCitySet"), DataSet).Tables("lkCity"), .NotificationView = New DataView(NotificationList.Load.Tables(trNotification.TableName), "Category=1", "ID", DataViewRowState.CurrentRows), .HomeLocation = lHome}
+                Using New Dialogs
+                    lForm.Show()
+                End Using
+                Assert.Equal("Tokyo", lForm.cmbClock2.Text)
+            End Using
+        Finally
+            gIsTrialVersion = False
+            Forget("NotificationList")
+        End Try
+    End Sub
+End Class

@@ -59,7 +59,7 @@ Public Class ScreenTests
 
     <Fact>
     Public Sub CityAreaShowsACityAndTheTrialRefusesChanges()
-        Using lForm As New frmstCity With {.CityView = CityView(), .CountryView = CountryView(), .HomeCity = "Sydney"}
+        Using lForm As New frmstCity With {.Text = "City/Area", .CityView = CityView(), .CountryView = CountryView(), .HomeCity = "Sydney"}
             lForm.Show()
             Assert.Equal("Australia", lForm.cmbCountry.Text)
             Assert.Equal("South", lForm.cmbLatPole.Text)
@@ -96,7 +96,7 @@ Public Class ScreenTests
 
     <Fact>
     Public Sub CountryShowsItsRuleAndThisYearsDSTDates()
-        Using lForm As New frmstCountry With {.CountryView = CountryView(), .HomeCountry = "Australia"}
+        Using lForm As New frmstCountry With {.Text = "Country", .CountryView = CountryView(), .HomeCountry = "Australia"}
             lForm.Show()
             Assert.Equal("Commonwealth of Australia", lForm.txtFullName.Text)
             Assert.Equal("000", lForm.txtAmbulance.Text)
@@ -233,7 +233,7 @@ Public Class ScreenTests
     <Fact>
     Public Sub WorldDiaryShowsACountryAndItsCities()
         Try
-            Using lForm As New frmWorldDiary With {.CountryView = New DataView(CountrySet.Tables("lkCountry"), "Status='1'", "Name", DataViewRowState.CurrentRows), .CitySet = CitySet(), .HomeLocation = Place("New York", Now)}
+            Using lForm As New frmWorldDiary With {.Text = "World Diary", .CountryView = New DataView(CountrySet.Tables("lkCountry"), "Status='1'", "Name", DataViewRowState.CurrentRows), .CitySet = CitySet(), .HomeLocation = Place("New York", Now)}
                 lForm.Show()
                 Assert.Equal("United States", lForm.cmbCountry.Text)
                 Assert.Equal("United States of America", lForm.lblFullName.Text)
