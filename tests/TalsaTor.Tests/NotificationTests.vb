@@ -135,4 +135,123 @@ Public Class NotificationTests
             Forget("NotificationList")
         End Try
     End Sub
+    <Fact>
+    Public Sub DailyReminderForAnotherDayIsNotDueToday()
+        Dim lMain As frmMain = Main()
+        Dim lHome As GEOCalculator.Location = Place("New York", Now)
+        SetField(lMain, "gHomeLocation", lHome)
+        Dim lTable As DataTable = CType(Field(lMain, "gNotificationSet"), DataSet).Tables(trNotification.TableName)
+        Dim lView As New DataView(lTable, "", "ID", DataViewRowState.CurrentRows)
+        Try
+            Dim lRow As DataRow = NewRow(lView, "Tomorrow", TimeCalculator.NotificationType.Daily, "New York", Now.AddMinutes(1))
+            Dim lDays() As String = CLR_DAY_STRING.Split("|"c)
+            lDays((Now.DayOfWeek + 1) Mod 7) = "-1"
+            lRow("Days") = String.Join("|", lDays)
+            NotificationList.SetNotification(lRow, lView)
+            Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
+            Using lDialogs As New Dialogs
+                Invoke(lMain, "NextTodayNotification")
+                Dim lUntil As Date = Now.AddSeconds(2)
+                Do While Now < lUntil
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(20)
+                Loop
+                Assert.Equal("No upcoming notifications for current day", lDialogs.Shown.Single)
+            End Using
+        Finally
+            NotificationList.DeleteNotification("Tomorrow", lView)
+            lTable.AcceptChanges()
+            Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
+        End Try
+    End Sub
+
+    Private Shared Function NotifyMe(ByVal iView As DataView, ByVal iType As TimeCalculator.NotificationType, ByVal iActivity As DMLActivity, ByVal iOccasion As String) As frmNotifyMe
+        ' As frmNotifyList opens it.
+        Dim lForm As New frmNotifyMe With {.Text = "Notify Me", .CityView = CityView(), .CountryView = CountryView(), .HomeLocation = Place("New York", Now), _
+                                           .NotifyType = iType.ToString, .NotificationView = iView, .Occasion = iOccasion, .DMLActivity = iActivity}
+        lForm.Show()
+        Return lForm
+    End Function
+
+    <Fact>
+    Public Sub NotifyMeAddsUpdatesDeletesAndRefusesWhatItShould()
+        Dim lView As DataView = NotifyMeView()
+        Try
+            Using lForm As frmNotifyMe = NotifyMe(lView, TimeCalculator.NotificationType.OneTime, DMLActivity.Insert, ""), lDialogs As New Dialogs
+                Invoke(lForm, "btnSave_Click", lForm, EventArgs.Empty)
+                lForm.txtOccasion.Text = "Past"
+                lForm.dtpDate.Value = Now.AddDays(-1)
+                Invoke(lForm, "btnSave_Click", lForm, EventArgs.Empty)
+                lForm.txtOccasion.Text = "Flight"
+                lForm.cmbCity.Text = "Tokyo"
+                lForm.dtpDate.Value = Now.AddDays(2)
+                Invoke(lForm, "btnSave_Click", lForm, EventArgs.Empty)
+                Assert.Equal("Occasion should not be empty, try again...", lDialogs.Shown(0))
+                Assert.Contains("is less than current local date/time", lDialogs.Shown(1))
+                Assert.Equal(2, lDialogs.Shown.Count)
+                lForm.Close()
+            End Using
+            Assert.Equal("Tokyo", NotificationList.Load.Tables(trNotification.TableName).Rows(0)("City"))
+
+            Using lForm As frmNotifyMe = NotifyMe(lView, TimeCalculator.NotificationType.Daily, DMLActivity.Insert, "")
+                lForm.txtOccasion.Text = "Standup"
+                Invoke(lForm, "Clock1lbl_Click", lForm.lblMonday, EventArgs.Empty)
+                Invoke(lForm, "btnSave_Click", lForm, EventArgs.Empty)
+                lForm.Close()
+            End Using
+            Assert.Equal("-1|0|-1|-1|-1|-1|-1", lView(lView.Find("Standup"))("Days"))
+
+            Using lForm As frmNotifyMe = NotifyMe(lView, TimeCalculator.NotificationType.Daily, DMLActivity.Update, "Standup")
+                Assert.Equal(DAY_UNSELECT_COLOR, lForm.lblMonday.BackColor)
+                lForm.txtDescription.Text = "Team call"
+                Invoke(lForm, "btnSave_Click", lForm, EventArgs.Empty)
+                lForm.Close()
+            End Using
+            Assert.Equal("Team call", lView(lView.Find("Standup"))("Description"))
+
+            NotificationList.SetNotification(NewRow(lView, "Birthday", TimeCalculator.NotificationType.Yearly, "London", Now), lView)
+            gIsTrialVersion = True
+            Using lForm As frmNotifyMe = NotifyMe(lView, TimeCalculator.NotificationType.Yearly, DMLActivity.Insert, ""), lDialogs As New Dialogs
+                lForm.txtOccasion.Text = "Fourth"
+                Invoke(lForm, "btnSave_Click", lForm, EventArgs.Empty)
+                Assert.Equal("Trial version only allow you to add three notification.", lDialogs.Shown.Single)
+            End Using
+            Assert.Equal(3, lView.Count)
+
+            Using lForm As frmNotifyMe = NotifyMe(lView, TimeCalculator.NotificationType.OneTime, DMLActivity.Update, "Flight"), lDialogs As New Dialogs(DialogResult.Yes)
+                Invoke(lForm, "btnDelete_Click", lForm, EventArgs.Empty)
+            End Using
+            Assert.Equal(-1, lView.Find("Flight"))
+            Assert.Equal(2, NotificationList.Load.Tables(trNotification.TableName).Rows.Count)
+        Finally
+            gIsTrialVersion = False
+            Forget("NotificationList")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NotifyMeListsByTypeAndSortAndKeepsThem()
+        Dim lView As DataView = NotifyMeView()
+        NotificationList.SetNotification(NewRow(lView, "Standup", TimeCalculator.NotificationType.Daily, "Tokyo", Now), lView)
+        NotificationList.SetNotification(NewRow(lView, "Flight", TimeCalculator.NotificationType.OneTime, "Tokyo", Now.AddDays(1)), lView)
+        NotificationList.SetNotification(NewRow(lView, "Train", TimeCalculator.NotificationType.OneTime, "London", Now.AddDays(2)), lView)
+        Try
+            Using lForm As New frmNotifyList With {.Text = "Notify Me", .CityView = CityView(), .CountryView = CountryView(), .HomeLocation = Place("New York", Now), .NotificationTable = lView.Table}
+                lForm.Show()
+                Assert.Equal(1, CType(lForm.dtgNotificationList.DataSource, DataView).Count)
+                lForm.cmbType.Text = "OneTime"
+                lForm.cmbSortBy.Text = "City/Area"
+                Dim lList As DataView = CType(lForm.dtgNotificationList.DataSource, DataView)
+                Assert.Equal({"Train", "Flight"}, lList.Cast(Of DataRowView).Select(Function(r) CStr(r("ID"))))
+                lForm.Close()
+            End Using
+            Using lForm As New frmNotifyList With {.Text = "Notify Me", .CityView = CityView(), .CountryView = CountryView(), .HomeLocation = Place("New York", Now), .NotificationTable = lView.Table}
+                lForm.Show()
+                Assert.Equal("OneTime", lForm.cmbType.Text)
+                Assert.Equal("City/Area", lForm.cmbSortBy.Text)
+            End Using
+        Finally
+            Forget("Notify Me")
+        End Try
+    End Sub
 End Class
