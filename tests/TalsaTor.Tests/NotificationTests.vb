@@ -19,6 +19,25 @@ Public Class NotificationTests
         Return lRow
     End Function
 
+    ''' <summary>
+    ''' frmMain's own notification table, with the home set.
+    ''' </summary>
+    Private Shared Function MainNotifications(ByVal iHome As GEOCalculator.Location) As DataView
+        SetField(Main, "gHomeLocation", iHome)
+        Return New DataView(CType(Field(Main, "gNotificationSet"), DataSet).Tables(trNotification.TableName), "", "ID", DataViewRowState.CurrentRows)
+    End Function
+
+    ''' <summary>
+    ''' Lets the window's timers run, as the program's message loop does, until iDone or the time is up.
+    ''' </summary>
+    Private Shared Sub RunFor(ByVal iSeconds As Integer, ByVal iDone As Func(Of Boolean))
+        Dim lUntil As Date = Now.AddSeconds(iSeconds)
+        Do Until iDone() OrElse Now > lUntil
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
     Private Shared Function NotifyMeView() As DataView
         Return New DataView(New trNotification().Tables(trNotification.TableName), "Category=2", "ID", DataViewRowState.CurrentRows)
     End Function
@@ -106,9 +125,7 @@ Public Class NotificationTests
     Public Sub OneTimeReminderFiresAtItsHomeMinuteAndIsRemoved()
         Dim lMain As frmMain = Main()
         Dim lHome As GEOCalculator.Location = Place("New York", Now)
-        SetField(lMain, "gHomeLocation", lHome)
-        Dim lTable As DataTable = CType(Field(lMain, "gNotificationSet"), DataSet).Tables(trNotification.TableName)
-        Dim lView As New DataView(lTable, "", "ID", DataViewRowState.CurrentRows)
+        Dim lView As DataView = MainNotifications(lHome)
         Try
             If Now.Second > 50 Then Threading.Thread.Sleep(11000)
             ' The Tokyo time that is this very minute at home.
@@ -116,11 +133,7 @@ Public Class NotificationTests
             Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
             Using lDialogs As New Dialogs
                 Invoke(lMain, "NextTodayNotification")
-                Dim lUntil As Date = Now.AddSeconds(5)
-                Do While lView.Find("Flight") >= 0 AndAlso Now < lUntil
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(20)
-                Loop
+                RunFor(5, Function() lView.Find("Flight") < 0)
                 Assert.Contains("Local Time: " & Now.ToShortTimeString, lDialogs.Shown(0))
                 Assert.StartsWith("Flight", lDialogs.Shown(1))
                 Assert.Contains("Call Tokyo", lDialogs.Shown(1))
@@ -135,13 +148,12 @@ Public Class NotificationTests
             Forget("NotificationList")
         End Try
     End Sub
+
     <Fact>
     Public Sub DailyReminderForAnotherDayIsNotDueToday()
         Dim lMain As frmMain = Main()
         Dim lHome As GEOCalculator.Location = Place("New York", Now)
-        SetField(lMain, "gHomeLocation", lHome)
-        Dim lTable As DataTable = CType(Field(lMain, "gNotificationSet"), DataSet).Tables(trNotification.TableName)
-        Dim lView As New DataView(lTable, "", "ID", DataViewRowState.CurrentRows)
+        Dim lView As DataView = MainNotifications(lHome)
         Try
             Dim lRow As DataRow = NewRow(lView, "Tomorrow", TimeCalculator.NotificationType.Daily, "New York", Now.AddMinutes(1))
             Dim lDays() As String = CLR_DAY_STRING.Split("|"c)
@@ -151,16 +163,12 @@ Public Class NotificationTests
             Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
             Using lDialogs As New Dialogs
                 Invoke(lMain, "NextTodayNotification")
-                Dim lUntil As Date = Now.AddSeconds(2)
-                Do While Now < lUntil
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(20)
-                Loop
+                RunFor(2, Function() False)
                 Assert.Equal("No upcoming notifications for current day", lDialogs.Shown.Single)
             End Using
         Finally
             NotificationList.DeleteNotification("Tomorrow", lView)
-            lTable.AcceptChanges()
+            lView.Table.AcceptChanges()
             Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
         End Try
     End Sub
