@@ -262,4 +262,21 @@ Public Class NotificationTests
             Forget("Notify Me")
         End Try
     End Sub
+    <Fact>
+    Public Sub DeletedReminderDoesNotFire()
+        Dim lMain As frmMain = Main()
+        Dim lHome As GEOCalculator.Location = Place("New York", Now)
+        Dim lView As DataView = MainNotifications(lHome)
+        If Now.Second > 55 Then Threading.Thread.Sleep(6000)
+        NotificationList.SetNotification(NewRow(lView, "Cancelled", TimeCalculator.NotificationType.Daily, "New York", Now), lView)
+        Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
+        ' As frmMain reschedules after Notify Me deleted the row.
+        NotificationList.DeleteNotification("Cancelled", lView)
+        lView.Table.AcceptChanges()
+        Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
+        Using lDialogs As New Dialogs
+            RunFor(2, Function() False)
+            Assert.Empty(lDialogs.Shown)
+        End Using
+    End Sub
 End Class
