@@ -135,7 +135,7 @@ Public Class ClockScreenTests
     <Fact>
     Public Sub DirectionTellerDrawsAndKeepsThePair()
         Try
-            Using lForm As New frmDirectionTeller With {.Text = "Direction Teller", .CityTable = CType(Field(Main, "gCitySet"), DataSet).Tables("lkCity"), .CountryView = CountryView(), .HomeCity = "London"}
+            Using lForm As New frmDirectionTeller With {.Text = "Direction Teller", .CityTable = CitySet.Tables("lkCity"), .CountryView = CountryView(), .HomeCity = "London"}
                 lForm.Show()
                 Assert.Equal("London", lForm.cmbFromCity.Text)
                 lForm.cmbToCity.Text = "New York"
@@ -145,7 +145,7 @@ Public Class ClockScreenTests
                 End Using
                 lForm.Close()
             End Using
-            Using lForm As New frmDirectionTeller With {.Text = "Direction Teller", .CityTable = CType(Field(Main, "gCitySet"), DataSet).Tables("lkCity"), .CountryView = CountryView(), .HomeCity = "Tokyo"}
+            Using lForm As New frmDirectionTeller With {.Text = "Direction Teller", .CityTable = CitySet.Tables("lkCity"), .CountryView = CountryView(), .HomeCity = "Tokyo"}
                 lForm.Show()
                 Assert.Equal("London", lForm.cmbFromCity.Text)
                 Assert.Equal("New York", lForm.cmbToCity.Text)
@@ -161,7 +161,7 @@ Public Class ClockScreenTests
         Dim lHome As GEOCalculator.Location = Place("New York", Now)
         Try
             gIsTrialVersion = True
-            Using lForm As New frmWorldClock With {.Text = "World Clock", .CountryView = CountryView(), .CityTable = CType(Field(Main, "gCitySet"), DataSet).Tables("lkCity"), .NotificationView = New DataView(lTable, "Category=1", "ID", DataViewRowState.CurrentRows), .HomeLocation = lHome}
+            Using lForm As New frmWorldClock With {.Text = "World Clock", .CountryView = CountryView(), .CityTable = CitySet.Tables("lkCity"), .NotificationView = New DataView(lTable, "Category=1", "ID", DataViewRowState.CurrentRows), .HomeLocation = lHome}
                 Using lDialogs As New Dialogs
                     lForm.Show()
                     lForm.cmbClock2.Text = "Tokyo"
@@ -173,7 +173,7 @@ Public Class ClockScreenTests
             End Using
             Assert.Equal(4, lTable.Select("Category=1").Length)
             Assert.Equal("Tokyo", lTable.Select("ID='Clock2'")(0)("City"))
-            Using lForm As New frmWorldClock With {.Text = "World Clock", .CountryView = CountryView(), .CityTable = CType(Field(Main, "gCitySet"), DataSet).Tables("lkCity"), .NotificationView = New DataView(NotificationList.Load.Tables(trNotification.TableName), "Category=1", "ID", DataViewRowState.CurrentRows), .HomeLocation = lHome}
+            Using lForm As New frmWorldClock With {.Text = "World Clock", .CountryView = CountryView(), .CityTable = CitySet.Tables("lkCity"), .NotificationView = New DataView(NotificationList.Load.Tables(trNotification.TableName), "Category=1", "ID", DataViewRowState.CurrentRows), .HomeLocation = lHome}
                 Using New Dialogs
                     lForm.Show()
                 End Using

@@ -38,6 +38,13 @@ Public Class NotificationTests
         Loop
     End Sub
 
+    ''' <summary>
+    ''' Schedules the next reminder anew, as frmMain does after its table changed.
+    ''' </summary>
+    Private Shared Sub Reschedule(ByVal iMain As frmMain)
+        Invoke(iMain, "SetNotification", Field(iMain, "_gNotification"), True)
+    End Sub
+
     Private Shared Function NotifyMeView() As DataView
         Return New DataView(New trNotification().Tables(trNotification.TableName), "Category=2", "ID", DataViewRowState.CurrentRows)
     End Function
@@ -130,7 +137,7 @@ Public Class NotificationTests
             If Now.Second > 50 Then Threading.Thread.Sleep(11000)
             ' The Tokyo time that is this very minute at home.
             NotificationList.SetNotification(NewRow(lView, "Flight", TimeCalculator.NotificationType.OneTime, "Tokyo", TimeCalculator.GetLocalTime(lHome, Place("Tokyo", Now), Now)), lView)
-            Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
+            Reschedule(lMain)
             Using lDialogs As New Dialogs
                 Invoke(lMain, "NextTodayNotification")
                 RunFor(5, Function() lView.Find("Flight") < 0)
@@ -160,7 +167,7 @@ Public Class NotificationTests
             lDays((Now.DayOfWeek + 1) Mod 7) = "-1"
             lRow("Days") = String.Join("|", lDays)
             NotificationList.SetNotification(lRow, lView)
-            Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
+            Reschedule(lMain)
             Using lDialogs As New Dialogs
                 Invoke(lMain, "NextTodayNotification")
                 RunFor(2, Function() False)
@@ -169,7 +176,7 @@ Public Class NotificationTests
         Finally
             NotificationList.DeleteNotification("Tomorrow", lView)
             lView.Table.AcceptChanges()
-            Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
+            Reschedule(lMain)
         End Try
     End Sub
 
@@ -262,6 +269,7 @@ Public Class NotificationTests
             Forget("Notify Me")
         End Try
     End Sub
+
     <Fact>
     Public Sub DeletedReminderDoesNotFire()
         Dim lMain As frmMain = Main()
@@ -269,11 +277,11 @@ Public Class NotificationTests
         Dim lView As DataView = MainNotifications(lHome)
         If Now.Second > 55 Then Threading.Thread.Sleep(6000)
         NotificationList.SetNotification(NewRow(lView, "Cancelled", TimeCalculator.NotificationType.Daily, "New York", Now), lView)
-        Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
+        Reschedule(lMain)
         ' As frmMain reschedules after Notify Me deleted the row.
         NotificationList.DeleteNotification("Cancelled", lView)
         lView.Table.AcceptChanges()
-        Invoke(lMain, "SetNotification", Field(lMain, "_gNotification"), True)
+        Reschedule(lMain)
         Using lDialogs As New Dialogs
             RunFor(2, Function() False)
             Assert.Empty(lDialogs.Shown)

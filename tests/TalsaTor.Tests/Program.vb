@@ -25,6 +25,14 @@ Friend Module Program
         Return CType(Field(Main, "gCityView"), DataView)
     End Function
 
+    Friend Function CountrySet() As DataSet
+        Return CType(Field(Main, "gCountrySet"), DataSet)
+    End Function
+
+    Friend Function CitySet() As DataSet
+        Return CType(Field(Main, "gCitySet"), DataSet)
+    End Function
+
     Friend Function Place(ByVal iCity As String, ByVal iMoment As Date) As GEOCalculator.Location
         Return TimeCalculator.GetLocation(CountryView, CityView, iCity, iMoment)
     End Function

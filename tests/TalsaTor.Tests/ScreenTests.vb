@@ -6,14 +6,6 @@ Imports System.ComponentModel
 Public Class ScreenTests
     Implements IDisposable
 
-    Private Shared Function CountrySet() As DataSet
-        Return CType(Field(Main, "gCountrySet"), DataSet)
-    End Function
-
-    Private Shared Function CitySet() As DataSet
-        Return CType(Field(Main, "gCitySet"), DataSet)
-    End Function
-
     Public Sub Dispose() Implements IDisposable.Dispose
         gIsTrialVersion = False
     End Sub
