@@ -99,6 +99,8 @@ Public Class frmTimeTeller
 
     Private Sub frmTimeTeller_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Try
+            ' The clock draws on the surface taken in Load, so it is stopped with the form.
+            tmrClock.Enabled = False
             Dim tnt As TimeTeller
             tnt.City = cmbCity.Text
             tnt.Functionality = cmbFunctionality.Text

@@ -101,13 +101,16 @@ Public Class ClockScreenTests
                 End Using
                 ' The live clock is back on today.
                 Assert.Equal(Now.Date, lForm.dtpDate.Value.Date)
-                lForm.cmbFunctionality.SelectedIndex = 6
                 lForm.Close()
+                ' Closed from the live view, its clock stops with it.
+                Assert.False(lForm.tmrClock.Enabled)
             End Using
             Using lForm As New frmTimeTeller With {.Text = "Time Teller", .CityView = CityView(), .CountryView = CountryView(), .HomeLocation = Place("New York", Now)}
                 lForm.Show()
                 Assert.Equal("Adelaide", lForm.cmbCity.Text)
-                Assert.Equal("Day/Night Hours", lForm.cmbFunctionality.Text)
+                Assert.Equal(0, lForm.cmbFunctionality.SelectedIndex)
+                Assert.True(lForm.tmrClock.Enabled)
+                lForm.Close()
             End Using
         Finally
             Forget("Time Teller")
