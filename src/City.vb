@@ -64,7 +64,7 @@ Public Class City
         Dim iRowIndex As Integer
         ' Find uses the view's sort key, so the view must be sorted on the ID column.
         iRowIndex = iDataView.Find(iID)
-        iDataView.Delete(iRowIndex)
+        If iRowIndex >= 0 Then iDataView.Delete(iRowIndex)
 
         Return iRowIndex
     End Function

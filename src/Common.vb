@@ -255,8 +255,11 @@ Public Module Common
 
         ' StreamWriter replaces any existing file of the same name in the Data folder.
         lWriter = New System.IO.StreamWriter(GetFileName(ObjectName))
-        lSerializer.Serialize(lWriter, iObj)
-        lWriter.Close()
+        Try
+            lSerializer.Serialize(lWriter, iObj)
+        Finally
+            lWriter.Close()
+        End Try
 
     End Sub
     Public Function DeserializeObject(ByVal ObjectName As String, ByVal iType As Type) As Object
@@ -270,8 +273,11 @@ Public Module Common
         ' "no saved data."
         If System.IO.File.Exists(lFileName) Then
             Dim lStream As New System.IO.FileStream(lFileName, IO.FileMode.Open, IO.FileAccess.Read)
-            lObject = lSerializer.Deserialize(lStream)
-            lStream.Close()
+            Try
+                lObject = lSerializer.Deserialize(lStream)
+            Finally
+                lStream.Close()
+            End Try
             Return lObject
         End If
         Return Nothing
@@ -417,6 +423,7 @@ Public Module Common
         Dim lBackShade As New SolidBrush(Color.DarkBlue)
         Dim lSunHours As New SolidBrush(Color.Yellow)
         Dim lPoint As Point
+        Dim lHourFont As New Font(ENGLISH_FONT, 7, FontStyle.Regular)
 
         DrawFillCircle(iCenter, CInt(iRadius + 2), iBrush, iGraphics)
         DrawFillCircle(iCenter, CInt(iRadius - 12), lBackShade, iGraphics)
@@ -425,7 +432,7 @@ Public Module Common
         ' the top. The (-4,-5) shift moves each label's box toward its mark.
         For lIndex = 1 To 24
             WriteString(CStr(lIndex), _
-                        New Font(ENGLISH_FONT, 7, FontStyle.Regular), _
+                        lHourFont, _
                         iSize, _
                         GetPoint((90) - (15 * lIndex), iRadius - 5, New Point(iCenter.X - 4, iCenter.Y - 5)), _
                         iGraphics)
@@ -442,6 +449,8 @@ Public Module Common
 
         lHourPen.Dispose()
         lSunHours.Dispose()
+        lBackShade.Dispose()
+        lHourFont.Dispose()
     End Sub
     ''' <summary>
     ''' The circle's bounding square has side 2 × iRadius and is offset from the center to its
@@ -537,6 +546,8 @@ Public Module Common
         e.DrawString(iText, lFont, lBrush, lRect, format)
 
         lBrush.Dispose()
+        lFont.Dispose()
+        format.Dispose()
     End Sub
     ''' <summary>
     ''' Centers the text on iLocation both horizontally and vertically, using its measured size.
@@ -570,6 +581,7 @@ Public Module Common
 
 
         lBrush.Dispose()
+        lFont.Dispose()
     End Sub
 
 #End Region
@@ -587,6 +599,7 @@ Public Module Common
             e.DrawString(lstrStation(lIndex).TrimStart(), lFont, iBrush, iPoint.X, iPoint.Y)
             iPoint.Y = iPoint.Y + SUB_HEADER
         Next
+        lFont.Dispose()
         WriteString = CShort(iPoint.Y)
 
     End Function
@@ -608,6 +621,7 @@ Public Module Common
             iPoint.Y = iPoint.Y + SUB_HEADER
         Next
         lBrush.Dispose()
+        lFont.Dispose()
         WriteString = CShort(iPoint.Y)
 
     End Function
@@ -652,6 +666,7 @@ Public Module Common
         lRect = New Rectangle(CInt((iScreenSize.Width / 2) - (iBitmap.Width / 2)), CInt((iScreenSize.Height / 2) - (iBitmap.Height / 2)), iBitmap.Width, iBitmap.Height)
 
         iGraphics.DrawImage(iBitmap, lRect, 0, 0, iBitmap.Width, iBitmap.Height, GraphicsUnit.Pixel, lImageAttributes)
+        lImageAttributes.Dispose()
 
     End Sub
     Public Sub SetClock(ByVal iBitmap As Bitmap, ByVal iPoint As Point, ByVal iGraphics As Graphics)
@@ -664,6 +679,7 @@ Public Module Common
         lRect = New Rectangle(iPoint.X, iPoint.Y, iBitmap.Width, iBitmap.Height)
 
         iGraphics.DrawImage(iBitmap, lRect, 0, 0, iBitmap.Width, iBitmap.Height, GraphicsUnit.Pixel, lImageAttributes)
+        lImageAttributes.Dispose()
 
     End Sub
 #End Region

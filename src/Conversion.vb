@@ -17,7 +17,7 @@ Public Class Conversion
     Private Const YARD_METER_MULTIPLE As Double = 0.9144
     Private Const MILE_KILOMETER_MULTIPLE As Double = 1.609344
     Private Const sqINCH_sqCENTIMETER_MULTIPLE As Double = 6.4516
-    Private Const sqFEET_sqMETER_MULTIPLE As Double = 0.09290341
+    Private Const sqFEET_sqMETER_MULTIPLE As Double = 0.09290304
     Private Const sqYARD_sqMETER_MULTIPLE As Double = 0.83612736
     Private Const ACRE_HECTARE_MULTIPLE As Double = 0.4046873
     Private Const sqMILE_sqKILOMETER_MULTIPLE As Double = 2.58998811

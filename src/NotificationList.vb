@@ -140,7 +140,7 @@ Public Class NotificationList
                     oDataRowView(trNotification.NotifyDateTime) = odtmNotifyTime.ToShortTimeString
                 Case TimeCalculator.NotificationType.Yearly.ToString.ToLower
                     odtmNotifyTime = CDate(oDataRowView(trNotification.NotifyDate))
-                    odtmNotifyTime = CDate(CDate(Now.Year & "," & odtmNotifyTime.Month & "," & odtmNotifyTime.Day).ToShortDateString + " " + CDate(oDataRowView(trNotification.NotifyTime)).ToShortTimeString)
+                    odtmNotifyTime = CDate(odtmNotifyTime.AddYears(Now.Year - odtmNotifyTime.Year).ToShortDateString + " " + CDate(oDataRowView(trNotification.NotifyTime)).ToShortTimeString)
                     ' The comparison with Now uses the unconverted time, before GetLocalTime
                     ' shifts it to the home location.
                     If odtmNotifyTime < Now Then
@@ -164,8 +164,8 @@ Public Class NotificationList
         iNotificationView.Table.DataSet.AcceptChanges()
     End Sub
     ''' <summary>
-    ''' Returns the deleted row's former index, or -1 for a blank ID. Find needs the view sorted on
-    ''' ID.
+    ''' Returns the deleted row's former index, or -1 for a blank ID or one not in the view. Find
+    ''' needs the view sorted on ID.
     ''' </summary>
     Public Shared Function DeleteNotification(ByVal iID As String, ByVal iDataView As DataView) As Integer
         Dim intIndex As Integer
@@ -173,7 +173,7 @@ Public Class NotificationList
             Return -1
         Else
             intIndex = iDataView.Find(iID)
-            iDataView.Delete(intIndex)
+            If intIndex >= 0 Then iDataView.Delete(intIndex)
             Return intIndex
         End If
     End Function

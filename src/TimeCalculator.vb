@@ -356,9 +356,7 @@ Public Class TimeCalculator
 
                 oInfo.Position = Position.SunSet
                 oInfo.Time = ISHTime
-                ' Unlike the other cases, the sunset-side time is passed first and the dawn-side
-                ' time second.
-                oInfo.PersistingTwilight = IsPersistingTwilight(CType(ISHTime.ToShortTimeString, Date), CType(FGRTime.ToShortTimeString, Date))
+                oInfo.PersistingTwilight = IsPersistingTwilight(CType(FGRTime.ToShortTimeString, Date), CType(ISHTime.ToShortTimeString, Date))
             Case Position.ET_Astronomical
                 Dim FGRTime As Date = Calculator(iDate, iLocation, PocketPCLibrary.GEOCalculator.SunPosition.FirstGlimmerOfDawn, ASTRONOMICAL_TWILIGHT)
                 Dim ISHTime As Date = Calculator(iDate, iLocation, PocketPCLibrary.GEOCalculator.SunPosition.InitialSignOfHorizon, ASTRONOMICAL_TWILIGHT)

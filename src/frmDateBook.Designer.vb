@@ -37,10 +37,10 @@ Partial Class frmDateBook
         Me.mcMonthCalendar.Font = New System.Drawing.Font("Times New Roman", 10.0!, System.Drawing.FontStyle.Regular)
         Me.mcMonthCalendar.Location = New System.Drawing.Point(39, 12)
         Me.mcMonthCalendar.Name = "mcMonthCalendar"
-        Me.mcMonthCalendar.SelectionEnd = New Date(2006, 2, 11, 0, 0, 0, 0)
+        Me.mcMonthCalendar.SelectionEnd = Date.Today
         Me.mcMonthCalendar.Size = New System.Drawing.Size(163, 158)
         Me.mcMonthCalendar.TabIndex = 2
-        Me.mcMonthCalendar.TodayDate = New Date(2006, 2, 11, 0, 0, 0, 0)
+        Me.mcMonthCalendar.TodayDate = Date.Today
         '
         'frmDateBook
         '

@@ -203,9 +203,9 @@ Public Class frmNotifyList
     End Sub
 
     Private Function CallNotifyEntryForm(ByVal iDMLActivity As DMLActivity) As Boolean
-        ' Counts Category 2 rows of every type, not only the type shown.
+        ' The dialog gets Category 2 rows of every type; an update needs a row of the type shown.
         Dim NotificationView As New DataView(gNotificationTable, "Category=2", "ID", DataViewRowState.CurrentRows)
-        If iDMLActivity = DMLActivity.Insert Or NotificationView.Count > 0 Then
+        If iDMLActivity = DMLActivity.Insert Or CType(dtgNotificationList.DataSource, DataView).Count > 0 Then
             Dim ShowDlg As New frmNotifyMe
             With ShowDlg
                 .Text = "Notify Me"
@@ -240,6 +240,7 @@ Public Class frmNotifyList
                 RefreshListView()
                 gHasChanges = True
             End If
+            ShowDlg.Dispose()
             Return True
         Else
             MessageBox.Show("There is no record to show, update or delete.", _

@@ -446,7 +446,7 @@ Public Class frmNotifyMe
                     If NotificationList.DeleteNotification(Me.txtOccasion.Text, gNotificationView) >= 0 Then
                         Me.Close()
                     Else
-                        MessageBox.Show("Unable to to delete.", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
+                        MessageBox.Show("Unable to to delete.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     End If
                 End If
             Else

@@ -66,9 +66,9 @@ Public Class frmTimeConverter
 				vLocation = TimeCalculator.GetLocation(gCountryView, gCityView, cmbCity.Text, dtpTime.Value)
 				gTime = TimeCalculator.GetLocalTime(gHomeLocation, vLocation, dtpTime.Value)
 		End Select
-		' The DST check pairs the converted date with the picker's own time of day, and it is
-		' made for vLocation, which is the home location in mode 1.
-		lblDST.Visible = PocketPCLibrary.GEOCalculator.IsDaylightTime(vLocation, CDate(gTime.ToShortDateString & " " & dtpTime.Value.ToShortTimeString))
+		' The DST check takes the converted date and time, and it is made for vLocation, which
+		' is the home location in mode 1.
+		lblDST.Visible = PocketPCLibrary.GEOCalculator.IsDaylightTime(vLocation, gTime)
 		' This band starts 5 pixels below the clock and copies the same 40-pixel rows of the
 		' background image. The time and date text falls inside it, so redrawing it wipes the
 		' previous text before new text is drawn. With a form height of 268 and a clock 120
@@ -170,7 +170,7 @@ Public Class frmTimeConverter
 			' Choices are stored under the form's Text, so changing the caption loses the
 			' saved state.
 			gPreserve = DeserializeObject(Me.Text, GetType(TimeConverter))
-			If gPreserve.Functionality Is Nothing Or gPreserve.Functionality Is Nothing Then
+			If gPreserve.Functionality Is Nothing Or gPreserve.City Is Nothing Then
 				cmbCity.SelectedIndex = 0
 				cmbFunctionality.SelectedIndex = 0
 			Else

@@ -41,7 +41,7 @@ Partial Class frmTimeTeller
         '
         'dtpDate
         '
-        Me.dtpDate.CustomFormat = "MMM/ddd/yyyy"
+        Me.dtpDate.CustomFormat = "MMM/dd/yyyy"
         Me.dtpDate.Font = New System.Drawing.Font("Times New Roman", 8.0!, System.Drawing.FontStyle.Regular)
         Me.dtpDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpDate.Location = New System.Drawing.Point(72, 271)

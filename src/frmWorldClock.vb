@@ -609,6 +609,7 @@ Public Class frmWorldClock
                     gNotifyDscription4 = setTime.NotifyDescription
                     lblNotifyTime4.Text = gNotifyTime4.ToShortTimeString
             End Select
+            setTime.Dispose()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)

@@ -270,6 +270,7 @@ Public Class frmWorldDiary
                 Me.Text = ""
                 frm.ShowDialog()
                 Me.Text = Me.Tag.ToString
+                frm.Dispose()
             Else
                 Throw New Exception("City information not found...")
             End If

@@ -66,7 +66,7 @@ Partial Class frmstCity
         '
         Me.nudLatDegree.Font = New System.Drawing.Font("Times New Roman", 8.0!, System.Drawing.FontStyle.Regular)
         Me.nudLatDegree.Location = New System.Drawing.Point(110, 52)
-        Me.nudLatDegree.Maximum = New Decimal(New Integer() {65, 0, 0, 0})
+        Me.nudLatDegree.Maximum = New Decimal(New Integer() {90, 0, 0, 0})
         Me.nudLatDegree.Name = "nudLatDegree"
         Me.nudLatDegree.Size = New System.Drawing.Size(63, 20)
         Me.nudLatDegree.TabIndex = 3

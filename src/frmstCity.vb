@@ -21,14 +21,14 @@ Public Class frmstCity
             ' This overload rounds to two decimals before splitting into degree and minute. The
             ' row-index overload passes the stored value unrounded.
             ucb = DecimalToCoordinate(Math.Round(CType(stCity.Item("Latitude"), Double), 2), True)
-            cmbLatPole.Text = ucb.Pole.ToString
-            ' NumericUpDown throws when Value is outside its range: 0 to 65 for latitude degrees,
+            cmbLatPole.Text = ucb.Pole.ToString.Substring(0, 1)
+            ' NumericUpDown throws when Value is outside its range: 0 to 90 for latitude degrees,
             ' 0 to 180 for longitude degrees and 0 to 59 for minutes.
             nudLatDegree.Value = ucb.Degree
             nudLatMinute.Value = ucb.Minute
 
             ucb = DecimalToCoordinate(Math.Round(CType(stCity.Item("Longitude"), Double), 2), False)
-            cmbLongPole.Text = ucb.Pole.ToString
+            cmbLongPole.Text = ucb.Pole.ToString.Substring(0, 1)
             nudLongDegree.Value = ucb.Degree
             nudLongMinute.Value = ucb.Minute
 
@@ -54,12 +54,12 @@ Public Class frmstCity
             cmbCountry.Text = stCity.Item("CountryName").ToString
 
             ucb = DecimalToCoordinate(CType(stCity.Item("Latitude"), Double), True)
-            cmbLatPole.Text = ucb.Pole.ToString
+            cmbLatPole.Text = ucb.Pole.ToString.Substring(0, 1)
             nudLatDegree.Value = ucb.Degree
             nudLatMinute.Value = ucb.Minute
 
             ucb = DecimalToCoordinate(CType(stCity.Item("Longitude"), Double), False)
-            cmbLongPole.Text = ucb.Pole.ToString
+            cmbLongPole.Text = ucb.Pole.ToString.Substring(0, 1)
             nudLongDegree.Value = ucb.Degree
             nudLongMinute.Value = ucb.Minute
 

@@ -90,6 +90,7 @@ Public Class ClockScreenTests
                 lForm.cmbCity.Text = "Adelaide"
                 lForm.cmbFunctionality.SelectedIndex = 1
                 lForm.dtpDate.Value = New Date(Now.Year, 1, 15)
+                Assert.Contains("15", lForm.dtpDate.Text)
                 ' Adelaide keeps summer time in January.
                 Assert.True(lForm.lblDST.Visible)
                 Using lDialogs As New Dialogs

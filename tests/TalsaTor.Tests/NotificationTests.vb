@@ -69,6 +69,7 @@ Public Class NotificationTests
 
             Assert.Equal(-1, NotificationList.DeleteNotification("", lView))
             NotificationList.DeleteNotification("Meeting", lView)
+            Assert.Equal(-1, NotificationList.DeleteNotification("Meeting", lView))
             NotificationList.Save(lView)
             Assert.Equal(0, NotificationList.Load.Tables(trNotification.TableName).Rows.Count)
         Finally
@@ -93,6 +94,19 @@ Public Class NotificationTests
         NotificationList.Syncronize(lView, CountryView, CityView, lHome)
         ' Tokyo +09:00 to Mumbai +05:30, neither on summer time.
         Assert.Equal(CDate("05:30").TimeOfDay, CDate(lView(lView.Find("Daily"))("LocalTime")).TimeOfDay)
+    End Sub
+
+    <Fact>
+    Public Sub LeapDayYearlyReminderFallsOnThe28thInOtherYears()
+        Dim lView As DataView = NotifyMeView()
+        Dim lHome As GEOCalculator.Location = Place("New York", Now)
+        NotificationList.SetNotification(NewRow(lView, "Leap", TimeCalculator.NotificationType.Yearly, "New York", New Date(2024, 2, 29, 9, 0, 0)), lView)
+        NotificationList.Syncronize(lView, CountryView, CityView, lHome)
+        Dim lNext As Date = CDate(lView(0)("NotifyDateTime"))
+        Assert.Equal(New Date(lNext.Year, 2, If(Date.IsLeapYear(lNext.Year), 29, 28)), lNext.Date)
+        ' frmMain asks whether it is due today.
+        SetField(Main, "gHomeLocation", lHome)
+        Assert.Equal(Now.Date = New Date(Now.Year, 2, If(Date.IsLeapYear(Now.Year), 29, 28)), CBool(Invoke(Main, "CheckValidNotification", lView(0).Row)))
     End Sub
 
     <Fact>
@@ -258,6 +272,12 @@ Public Class NotificationTests
                 lForm.cmbSortBy.Text = "City/Area"
                 Dim lList As DataView = CType(lForm.dtgNotificationList.DataSource, DataView)
                 Assert.Equal({"Train", "Flight"}, lList.Cast(Of DataRowView).Select(Function(r) CStr(r("ID"))))
+                lForm.cmbType.Text = "Yearly"
+                Using lDialogs As New Dialogs
+                    Invoke(lForm, "mnuUpdate_Delete_Click", lForm, EventArgs.Empty)
+                    Assert.Equal("There is no record to show, update or delete.", lDialogs.Shown.Single)
+                End Using
+                lForm.cmbType.Text = "OneTime"
                 lForm.Close()
             End Using
             Using lForm As New frmNotifyList With {.Text = "Notify Me", .CityView = CityView(), .CountryView = CountryView(), .HomeLocation = Place("New York", Now), .NotificationTable = lView.Table}

@@ -54,10 +54,11 @@ Public Class ScreenTests
         Using lForm As New frmstCity With {.Text = "City/Area", .CityView = CityView(), .CountryView = CountryView(), .HomeCity = "Sydney"}
             lForm.Show()
             Assert.Equal("Australia", lForm.cmbCountry.Text)
-            Assert.Equal("South", lForm.cmbLatPole.Text)
+            ' The poles show as the boxes' own items, which Save reads back.
+            Assert.Equal("S", lForm.cmbLatPole.Text)
             Assert.Equal(33D, lForm.nudLatDegree.Value)
             Assert.Equal(52D, lForm.nudLatMinute.Value)
-            Assert.Equal("East", lForm.cmbLongPole.Text)
+            Assert.Equal("E", lForm.cmbLongPole.Text)
             Assert.Equal(151D, lForm.nudLongDegree.Value)
             Assert.Equal(13D, lForm.nudLongMinute.Value)
             Assert.Equal("+10:00", lForm.cmbUTC.Text)
@@ -70,6 +71,9 @@ Public Class ScreenTests
             lLatitude.Degree = CInt(lForm.nudLatDegree.Value)
             lLatitude.Minute = CInt(lForm.nudLatMinute.Value)
             Assert.InRange(GEOCalculator.CoordinateToDecimal(lLatitude), -33.88, -33.86)
+            ' A polar station's latitude fits; a name not in the list deletes nothing.
+            lForm.nudLatDegree.Value = 78
+            Assert.Equal(-1, City.Delete("Atlantis", CityView()))
 
             Trial()
             Dim lName As New CancelEventArgs
@@ -200,6 +204,8 @@ Public Class ScreenTests
         Using lForm As New frmDateBook
             lForm.Show()
             Assert.True(lForm.mcMonthCalendar.Visible)
+            Assert.Equal(Today, lForm.mcMonthCalendar.TodayDate)
+            Assert.Equal(Today, lForm.mcMonthCalendar.SelectionStart)
         End Using
     End Sub
 
