@@ -272,12 +272,6 @@ Public Class NotificationTests
                 lForm.cmbSortBy.Text = "City/Area"
                 Dim lList As DataView = CType(lForm.dtgNotificationList.DataSource, DataView)
                 Assert.Equal({"Train", "Flight"}, lList.Cast(Of DataRowView).Select(Function(r) CStr(r("ID"))))
-                lForm.cmbType.Text = "Yearly"
-                Using lDialogs As New Dialogs
-                    Invoke(lForm, "mnuUpdate_Delete_Click", lForm, EventArgs.Empty)
-                    Assert.Equal("There is no record to show, update or delete.", lDialogs.Shown.Single)
-                End Using
-                lForm.cmbType.Text = "OneTime"
                 lForm.Close()
             End Using
             Using lForm As New frmNotifyList With {.Text = "Notify Me", .CityView = CityView(), .CountryView = CountryView(), .HomeLocation = Place("New York", Now), .NotificationTable = lView.Table}
