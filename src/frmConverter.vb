@@ -399,7 +399,7 @@ Public Class frmConverter
         End Try
     End Sub
 
-    Private Sub frmConversion_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmConverter_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Try
             Dim lstPreserve As UnitConversion
             Select Case True
@@ -430,7 +430,7 @@ Public Class frmConverter
         End Try
     End Sub
 
-    Private Sub frmConversion_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmConverter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Menu = New MainMenu
             txtValuetoConvert.Text = "0"

@@ -104,7 +104,7 @@ Partial Public Class frmHome
         End Try
     End Sub
 
-    Private Sub frmSetup_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmHome_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         Try
             Try
                 Me.SuspendLayout()
@@ -120,7 +120,7 @@ Partial Public Class frmHome
         End Try
     End Sub
 
-    Private Sub frmSetup_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmHome_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Try
             Dim iAddress As Common.Address
             iAddress.City = Me.cmbCity.Text
@@ -133,7 +133,7 @@ Partial Public Class frmHome
 
     End Sub
 
-    Private Sub pnlSetup_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlBack.Paint
+    Private Sub pnlBack_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlBack.Paint
         Try
             SetBackGround(gEarth, gPnlsize, e.Graphics)
         Catch iEx As Exception

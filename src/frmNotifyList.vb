@@ -102,7 +102,7 @@ Public Class frmNotifyList
         End Try
     End Sub
 
-    Private Sub frmNotificationList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNotifyList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' These must match the lowercase Case labels in RefreshListView.
             Dim SortBy() As String = New String() {"Occasion", "Date/Time", "City/Area"}

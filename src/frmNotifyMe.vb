@@ -317,7 +317,7 @@ Public Class frmNotifyMe
 
     End Sub
 
-    Private Sub Clock1lbl_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblWednesday.Click, lblTuesday.Click, lblThursday.Click, lblSunday.Click, lblSaturday.Click, lblMonday.Click, lblFriday.Click
+    Private Sub lblDay_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblWednesday.Click, lblTuesday.Click, lblThursday.Click, lblSunday.Click, lblSaturday.Click, lblMonday.Click, lblFriday.Click
         Try
             ' The background colour is the only place this form records whether a day is selected.
             ' A click flips it between the two colours.

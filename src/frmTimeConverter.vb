@@ -139,11 +139,11 @@ Public Class frmTimeConverter
 	End Sub
 
 	'================================================================================
-	' Private frmSetTime_Load(ByVal sender As (Object), ByVal e As System.EventArgs) As (Void)
+	' Private frmTimeConverter_Load(ByVal sender As (Object), ByVal e As System.EventArgs) As (Void)
 	'
 	'Handles load event of this form and initializes all form controls
 	'================================================================================
-	Private Sub frmSetTime_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmTimeConverter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Try
 			ControlBox = True
 			MaximizeBox = False
@@ -184,11 +184,11 @@ Public Class frmTimeConverter
 	End Sub
 
 	'================================================================================
-	' Private frmSetTime_Paint(ByVal sender As (Object), ByVal e As System.Windows.Forms.PaintEventArgs) As (Void)
+	' Private frmTimeConverter_Paint(ByVal sender As (Object), ByVal e As System.Windows.Forms.PaintEventArgs) As (Void)
 	'
 	'Paints the clock according to the various zones determined by the current time
 	'================================================================================
-	Private Sub frmSetTime_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+	Private Sub frmTimeConverter_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
 		' Drawing order matters: background, then clock face, then the converted time on top.
 		Dim vDisplaySlice As New Point(CDbl((Me.Width - gEarth.Width) / 2), 0)
 		SetBackGround(gEarth, vDisplaySlice, e.Graphics)
@@ -210,11 +210,11 @@ Public Class frmTimeConverter
 	End Sub
 
 	'================================================================================
-	' Private dtpNotifyTime_ValueChanged(ByVal sender As (Object), ByVal e As System.EventArgs) As (Void)
+	' Private dtpTime_ValueChanged(ByVal sender As (Object), ByVal e As System.EventArgs) As (Void)
 	'
 	'Handles ValueChanged event.
 	'================================================================================
-	Private Sub dtpNotifyTime_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpTime.ValueChanged
+	Private Sub dtpTime_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpTime.ValueChanged
 		Try
 			ConvertTime(gGraphics)
 		Catch ex As Exception

@@ -117,7 +117,7 @@ Public Class frmTimeTeller
 
     End Sub
 
-    Private Sub frmSunRiseSet_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTimeTeller_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             'Setup a blank menu and get graphics to draw items
             Me.Menu = New MainMenu
@@ -160,7 +160,7 @@ Public Class frmTimeTeller
         End Try
     End Sub
 
-    Private Sub frmSunRiseSet_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+    Private Sub frmTimeTeller_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Try
             'Try to fit the bar on a 320*320 display
             Dim loc1 As Point

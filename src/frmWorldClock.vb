@@ -616,7 +616,7 @@ Public Class frmWorldClock
         End Try
     End Sub
 
-    Private Sub Clock1lbl_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblWednesday4.Click, lblWednesday3.Click, lblWednesday2.Click, lblWednesday1.Click, lblTuesday4.Click, lblTuesday3.Click, lblTuesday2.Click, lblTuesday1.Click, lblThursday4.Click, lblThursday3.Click, lblThursday2.Click, lblThursday1.Click, lblSunday4.Click, lblSunday3.Click, lblSunday2.Click, lblSunday1.Click, lblSaturday4.Click, lblSaturday3.Click, lblSaturday2.Click, lblSaturday1.Click, lblMonday4.Click, lblMonday3.Click, lblMonday2.Click, lblMonday1.Click, lblFriday4.Click, lblFriday3.Click, lblFriday2.Click, lblFriday1.Click
+    Private Sub lblDay_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblWednesday4.Click, lblWednesday3.Click, lblWednesday2.Click, lblWednesday1.Click, lblTuesday4.Click, lblTuesday3.Click, lblTuesday2.Click, lblTuesday1.Click, lblThursday4.Click, lblThursday3.Click, lblThursday2.Click, lblThursday1.Click, lblSunday4.Click, lblSunday3.Click, lblSunday2.Click, lblSunday1.Click, lblSaturday4.Click, lblSaturday3.Click, lblSaturday2.Click, lblSaturday1.Click, lblMonday4.Click, lblMonday3.Click, lblMonday2.Click, lblMonday1.Click, lblFriday4.Click, lblFriday3.Click, lblFriday2.Click, lblFriday1.Click
         Try
             ' The day's on/off state lives only in BackColor. Any colour other than
             ' DAY_SELECT_COLOR counts as off and toggles to selected.

@@ -45,7 +45,7 @@ Public Class frmWorldDiary
         End Set
     End Property
 
-    Private Sub frmCountryInformation_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmWorldDiary_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         Try
             Me.SuspendLayout()
             pnlBack.Location = New System.Drawing.Point((Me.Width - gEarth.Width) / 2, 0)
@@ -56,7 +56,7 @@ Public Class frmWorldDiary
         End Try
     End Sub
 
-    Private Sub frmCountryInformation_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmWorldDiary_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Me.Menu = New MainMenu
             pcbFlag.BackColor = Color.White
@@ -93,7 +93,7 @@ Public Class frmWorldDiary
         End Try
     End Sub
 
-    Private Sub frmCountryInformation_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmWorldDiary_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Try
             Dim Diary As WorldDiary
             Diary.Country = cmbCountry.Text
@@ -108,7 +108,7 @@ Public Class frmWorldDiary
         End Try
     End Sub
 
-    Private Sub pnlMessage_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlBack.Paint
+    Private Sub pnlBack_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlBack.Paint
         Try
 
         Catch ex As Exception

@@ -74,7 +74,7 @@ Public Class frmstCity
     ''' <summary>
     ''' The city name, poles and coordinates are left as they are.
     ''' </summary>
-    Private Sub ClearNotificationList()
+    Private Sub ClearstCity()
         cmbCountry.SelectedIndex = -1
 
         cmbUTC.SelectedIndex = -1
@@ -147,7 +147,7 @@ Public Class frmstCity
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
-    Private Sub frmNotifyMe_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmstCity_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Try
             ' The view is saved only when its DataSet holds pending changes. If City.Save throws,
             ' gHasChanges stays False and the form still closes, because Cancel is never set.
@@ -159,7 +159,7 @@ Public Class frmstCity
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
-    Private Sub frmNotifyMe_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmstCity_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             Me.Menu = New MainMenu
             cmbUTC.DataSource = TimeZone()

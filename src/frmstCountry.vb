@@ -124,7 +124,7 @@ Partial Public Class frmstCountry
         End If
     End Sub
 
-    Private Sub ClearNotificationList()
+    Private Sub ClearstCountry()
         txtAmbulance.Text = ""
         txtFire.Text = ""
         txtPolice.Text = ""

@@ -224,7 +224,7 @@ Public Class NotificationTests
 
             Using lForm As frmNotifyMe = NotifyMe(lView, TimeCalculator.NotificationType.Daily, DMLActivity.Insert, "")
                 lForm.txtOccasion.Text = "Standup"
-                Invoke(lForm, "Clock1lbl_Click", lForm.lblMonday, EventArgs.Empty)
+                Invoke(lForm, "lblDay_Click", lForm.lblMonday, EventArgs.Empty)
                 Invoke(lForm, "btnSave_Click", lForm, EventArgs.Empty)
                 lForm.Close()
             End Using
