@@ -18,7 +18,7 @@ Imports System.Drawing
 Public Module Common
 
 #Region " Variables & Properties "
-#Region " Time Address Drinfhed"
+#Region " Globals & Address "
     Public gInstallationDate As Date
     ''' <summary>
     ''' This stays False until CheckVersionType or ShowLicenesScreen sets it, so trial checks pass

@@ -161,8 +161,8 @@ Public Class TimeCalculator
                     DSTStartTime = CType(iCountryDataView.Item(Recno).Item("DSTStartTime"), String)
                     DSTEndTime = CType(iCountryDataView.Item(Recno).Item("DSTEndTime"), String)
 
+                    Dim SetOfDSTEnd As DayLightSaving
                     Dim SetOfDSTStart As DayLightSaving
-                    Dim setOfDSTEnd As DayLightSaving
                     Dim DSTStartdate As Date
                     Dim DSTEndDate As Date
 
@@ -172,16 +172,14 @@ Public Class TimeCalculator
                         oLocation.SartDate = Nothing
                         oLocation.EndDate = Nothing
                     Else
-                        ' setOfDSTEnd is parsed from DSTStart and SetOfDSTStart from DSTEnd; the
-                        ' year shifts below keep that pairing.
-                        setOfDSTEnd = GetDayLightSaving(DSTStart)
-                        DSTDate = GetDSTDate(setOfDSTEnd, iDate.Year)
+                        SetOfDSTStart = GetDayLightSaving(DSTStart)
+                        DSTDate = GetDSTDate(SetOfDSTStart, iDate.Year)
                         ' The date string plus a time is parsed with the current culture, so
                         ' GetDSTDate output and the DSTStartTime and DSTEndTime texts must all be
                         ' readable in it.
                         DSTStartdate = CType((DSTDate + " " + DSTStartTime), Date)
-                        SetOfDSTStart = GetDayLightSaving(DSTEnd)
-                        DSTDate = GetDSTDate(SetOfDSTStart, iDate.Year)
+                        SetOfDSTEnd = GetDayLightSaving(DSTEnd)
+                        DSTDate = GetDSTDate(SetOfDSTEnd, iDate.Year)
                         DSTEndDate = CType(DSTDate + " " + DSTEndTime, Date)
                         ' A start on or after the end in the same year means the period spans the
                         ' new year. For iDate 10 Feb 2024, with rules of first Sunday of October
@@ -190,10 +188,10 @@ Public Class TimeCalculator
                         ' instead.
                         If DSTStartdate >= DSTEndDate Then
                             If (iDate <= DSTEndDate) Then
-                                DSTDate = GetDSTDate(setOfDSTEnd, iDate.Year - 1)
+                                DSTDate = GetDSTDate(SetOfDSTStart, iDate.Year - 1)
                                 DSTStartdate = CType(DSTDate + " " + DSTStartdate.ToShortTimeString, Date)
                             Else
-                                DSTDate = GetDSTDate(SetOfDSTStart, iDate.Year + 1)
+                                DSTDate = GetDSTDate(SetOfDSTEnd, iDate.Year + 1)
                                 DSTEndDate = CType(DSTDate + " " + DSTEndDate.ToShortTimeString, Date)
                             End If
                         End If
@@ -270,29 +268,29 @@ Public Class TimeCalculator
     ''' <remarks></remarks>
     Public Shared Function GetLocalTime(ByVal iSourceLocation As PocketPCLibrary.GEOCalculator.Location, ByVal iDestinationLocation As PocketPCLibrary.GEOCalculator.Location, ByVal iDate As Date) As Date
         'Add the Source City UTC to get the Time in UTC
-        Dim SourceLocationUTCinMin As Single = CType(PocketPCLibrary.GEOCalculator.GetTimeZone(iSourceLocation, iDate), Single)
-        Dim DestiantionLocationUTCinMin As Single
+        Dim SourceLocationUTCinHours As Single = CType(PocketPCLibrary.GEOCalculator.GetTimeZone(iSourceLocation, iDate), Single)
+        Dim DestinationLocationUTCinHours As Single
         Dim LocalTime As Date
 
         ' This first estimate uses the destination offset at the current moment, which may differ
         ' from the offset in force at the target time.
-        DestiantionLocationUTCinMin = CType(PocketPCLibrary.GEOCalculator.GetTimeZone(iDestinationLocation, Now), Single)
+        DestinationLocationUTCinHours = CType(PocketPCLibrary.GEOCalculator.GetTimeZone(iDestinationLocation, Now), Single)
 
         ' iDate is taken as the source's local time: subtracting the source offset gives UTC, then
         ' the destination offset is added. The offsets are applied as hours, so 10:00 with offsets
         ' +5.5 and -5 gives 04:30 UTC, then 23:30 on the previous day.
-        LocalTime = iDate.AddHours(SourceLocationUTCinMin * -1).AddHours(DestiantionLocationUTCinMin)
+        LocalTime = iDate.AddHours(SourceLocationUTCinHours * -1).AddHours(DestinationLocationUTCinHours)
 
-        Dim destinationUTCinMin As Single
+        Dim destinationUTCinHours As Single
 
         ' Reading the destination offset again at the computed time catches a DST change between
         ' now and then; if it differs, the conversion is redone once with that offset.
-        destinationUTCinMin = CType(PocketPCLibrary.GEOCalculator.GetTimeZone(iDestinationLocation, LocalTime), Single)
+        destinationUTCinHours = CType(PocketPCLibrary.GEOCalculator.GetTimeZone(iDestinationLocation, LocalTime), Single)
 
-        If DestiantionLocationUTCinMin = destinationUTCinMin Then
+        If DestinationLocationUTCinHours = destinationUTCinHours Then
             Return LocalTime
         Else
-            LocalTime = iDate.AddHours(SourceLocationUTCinMin * -1).AddHours(destinationUTCinMin)
+            LocalTime = iDate.AddHours(SourceLocationUTCinHours * -1).AddHours(destinationUTCinHours)
             Return LocalTime
         End If
     End Function

@@ -11,15 +11,15 @@ Public Class frmDateBook
         'Date       : 31 January 2006
         'Purpose    : Activated Event
         '#########################################################################################################////
-        Dim lTrail As New Point
+        Dim lOrigin As New Point
         Try
             Me.SuspendLayout()
             ' Centres the panel across the form. For example, a 260-pixel-wide form and a
             ' 240-pixel panel give X = 10.
-            lTrail.X = CInt((Me.Width - pnlBack.Width) / 2)
-            lTrail.Y = 0
+            lOrigin.X = CInt((Me.Width - pnlBack.Width) / 2)
+            lOrigin.Y = 0
             '################################################################################################################
-            pnlBack.Bounds = New Rectangle(lTrail.X, lTrail.Y, pnlBack.Width, Me.Height - 2)
+            pnlBack.Bounds = New Rectangle(lOrigin.X, lOrigin.Y, pnlBack.Width, Me.Height - 2)
             ' Centres the calendar inside the panel. With a 240-pixel panel and a 163-pixel
             ' calendar, X = CInt(38.5) = 38.
             mcMonthCalendar.Location = New Point(CInt((pnlBack.Width - mcMonthCalendar.Width) / 2), CInt((pnlBack.Height - mcMonthCalendar.Height) / 2))

@@ -94,17 +94,17 @@ Public Class frmDirectionTeller
         'Date       : 13 Feburary 2006
         'Purpose    : Activated Event
         '#########################################################################################################////
-        Dim lTrail As New Point
+        Dim lOrigin As New Point
         Try
             Me.SuspendLayout()
             ' Must use the same offset as the Paint handler so the combos line up with the edges
             ' of the drawn globe.
-            lTrail.X = CInt((Me.Width - Common.gEarth.Width) / 2)
-            lTrail.Y = 0
+            lOrigin.X = CInt((Me.Width - Common.gEarth.Width) / 2)
+            lOrigin.Y = 0
             '################################################################################################################
-            cmbFromCity.Location = New Point(lTrail.X + 2, 10)
+            cmbFromCity.Location = New Point(lOrigin.X + 2, 10)
             ' Right-aligns the destination combo inside the globe image with a 2-pixel margin.
-            cmbToCity.Location = New Point(lTrail.X + Common.gEarth.Width - cmbToCity.Width - 2, cmbFromCity.Location.Y)
+            cmbToCity.Location = New Point(lOrigin.X + Common.gEarth.Width - cmbToCity.Width - 2, cmbFromCity.Location.Y)
             Me.ResumeLayout()
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -180,16 +180,16 @@ Public Class frmDirectionTeller
         'Purpose    : Paint Direction
         '#########################################################################################################////
         Try
-            Dim lFromCountry As Location
-            Dim lToCountry As Location
+            Dim lFromLocation As Location
+            Dim lToLocation As Location
             '################################################################################################################
-            Dim lTrail As New Point(CInt((Me.Width - Common.gEarth.Width) / 2), 0)
-            Common.SetBackGround(Common.gEarth, lTrail, e.Graphics)
+            Dim lOrigin As New Point(CInt((Me.Width - Common.gEarth.Width) / 2), 0)
+            Common.SetBackGround(Common.gEarth, lOrigin, e.Graphics)
             '################################################################################################################
-            lFromCountry = TimeCalculator.GetLocation(gCountryView, gCityView, cmbFromCity.Text, Now)
-            lToCountry = TimeCalculator.GetLocation(gCountryView, gCityView, cmbToCity.Text, Now)
+            lFromLocation = TimeCalculator.GetLocation(gCountryView, gCityView, cmbFromCity.Text, Now)
+            lToLocation = TimeCalculator.GetLocation(gCountryView, gCityView, cmbToCity.Text, Now)
             '################################################################################################################
-            WriteDirection(lFromCountry, lToCountry, e.Graphics)
+            WriteDirection(lFromLocation, lToLocation, e.Graphics)
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try

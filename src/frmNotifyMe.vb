@@ -129,34 +129,34 @@ Public Class frmNotifyMe
 
         Dim RowIndex As Integer
         Dim NotifyTime As Date
-        Dim noView As DataRowView
+        Dim rowView As DataRowView
 
         ' Get Index of notification list.
         RowIndex = gNotificationView.Find(iID)
 
         If RowIndex >= 0 Then
-            noView = gNotificationView.Item(RowIndex)
+            rowView = gNotificationView.Item(RowIndex)
 
-            Me.txtOccasion.Text = noView.Item("ID")
-            Me.txtType.Text = noView.Item("Type")
+            Me.txtOccasion.Text = rowView.Item("ID")
+            Me.txtType.Text = rowView.Item("Type")
 
             ' Only daily reminders keep weekdays. Every other type shows seven zero fields, Monday
             ' first, in the same order as the label arguments and their Tags 0 to 6.
             If (Me.txtType.Text = NotificationType.Daily.ToString) Then
-                SetDayString(noView.Item("Days").ToString, lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
+                SetDayString(rowView.Item("Days").ToString, lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
             Else
                 SetDayString("0|0|0|0|0|0|0", lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
             End If
-            Me.cmbCity.Text = noView.Item("City")
+            Me.cmbCity.Text = rowView.Item("City")
             ' The Date column supplies only the day and the Time column only the clock time; both
             ' go through the current culture's short formats and are parsed back into a single
             ' value, so both columns must hold values CDate can read.
-            NotifyTime = CDate(CDate(noView.Item("Date")).ToShortDateString + " " + CDate(noView.Item("Time")).ToShortTimeString)
+            NotifyTime = CDate(CDate(rowView.Item("Date")).ToShortDateString + " " + CDate(rowView.Item("Time")).ToShortTimeString)
             Me.dtpDate.Value = NotifyTime
             Me.dtpTime.Value = NotifyTime
-            chkActive.Checked = CType(noView.Item("Active"), Boolean)
-            Me.txtDescription.Text = noView.Item("Description")
-            noView = Nothing
+            chkActive.Checked = CType(rowView.Item("Active"), Boolean)
+            Me.txtDescription.Text = rowView.Item("Description")
+            rowView = Nothing
         Else ' Clear the control.
             ClearNotificationList()
         End If
@@ -168,27 +168,27 @@ Public Class frmNotifyMe
     Private Sub ShowNotificationList(ByVal iRowIndex As Integer)
 
         Dim NotifyTime As Date
-        Dim noView As DataRowView
+        Dim rowView As DataRowView
 
         If iRowIndex >= 0 Then
-            noView = gNotificationView.Item(iRowIndex)
+            rowView = gNotificationView.Item(iRowIndex)
 
-            Me.txtOccasion.Text = noView.Item("ID")
-            Me.txtType.Text = noView.Item("Type")
-            Me.cmbCity.Text = noView.Item("City")
+            Me.txtOccasion.Text = rowView.Item("ID")
+            Me.txtType.Text = rowView.Item("Type")
+            Me.cmbCity.Text = rowView.Item("City")
 
             If (Me.txtType.Text = NotificationType.Daily.ToString) Then
-                SetDayString(noView.Item("Days").ToString, lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
+                SetDayString(rowView.Item("Days").ToString, lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
             Else
                 SetDayString("0|0|0|0|0|0|0", lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
             End If
 
-            NotifyTime = CDate(CDate(noView.Item("Date")).ToShortDateString + " " + CDate(noView.Item("Time")).ToShortTimeString)
+            NotifyTime = CDate(CDate(rowView.Item("Date")).ToShortDateString + " " + CDate(rowView.Item("Time")).ToShortTimeString)
             Me.dtpDate.Value = NotifyTime
             Me.dtpTime.Value = NotifyTime
-            chkActive.Checked = CType(noView.Item("Active"), Boolean)
-            Me.txtDescription.Text = noView.Item("Description")
-            noView = Nothing
+            chkActive.Checked = CType(rowView.Item("Active"), Boolean)
+            Me.txtDescription.Text = rowView.Item("Description")
+            rowView = Nothing
         End If
 
     End Sub

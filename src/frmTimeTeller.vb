@@ -101,15 +101,15 @@ Public Class frmTimeTeller
         Try
             ' The clock draws on the surface taken in Load, so it is stopped with the form.
             tmrClock.Enabled = False
-            Dim tnt As TimeTeller
-            tnt.City = cmbCity.Text
-            tnt.Functionality = cmbFunctionality.Text
+            Dim lPreserve As TimeTeller
+            lPreserve.City = cmbCity.Text
+            lPreserve.Functionality = cmbFunctionality.Text
             ' Structure Equals compares field by field, so the state is written only when the city
             ' or view differs from what was loaded.
-            If gPreserve.Equals(tnt) = False Then
+            If gPreserve.Equals(lPreserve) = False Then
                 ' Me.Text is the storage key here and in Load, so changing the form title loses
                 ' the saved state.
-                SerializeObject(Me.Text, CType(tnt, Object), GetType(TimeTeller))
+                SerializeObject(Me.Text, CType(lPreserve, Object), GetType(TimeTeller))
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)

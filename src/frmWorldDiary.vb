@@ -253,15 +253,15 @@ Public Class frmWorldDiary
         Try
             ApplyTrialLimitation(gHomeLocation.Name, cmbCity.Text, cmbCity.SelectedIndex, "Trial version only allow you to select first three cities.")
             ' Find relies on the Name sort set when the city view was built.
-            Dim lngIndex As Int16 = gCityDataView.Find(cmbCity.SelectedValue)
-            If lngIndex >= 0 Then
+            Dim lCityIndex As Int16 = gCityDataView.Find(cmbCity.SelectedValue)
+            If lCityIndex >= 0 Then
                 Dim frm As New frmCity
                 frm.Text = "City Info"
-                frm.CityLocation = TimeCalculator.GetLocation(gCountryDataView, gCityDataView, gCityDataView(lngIndex)("Name"), Now)
-                frm.AirportCode = gCityDataView(lngIndex)("AirportCode")
+                frm.CityLocation = TimeCalculator.GetLocation(gCountryDataView, gCityDataView, gCityDataView(lCityIndex)("Name"), Now)
+                frm.AirportCode = gCityDataView(lCityIndex)("AirportCode")
                 ' The phone code is the dial prefix, a dash, then the area code, or X when there
                 ' is none. For example, 44 with no area code gives "44-X".
-                frm.PhoneCode = gCityDataView(lngIndex)("DialPrefix") & "-" & IIf(Not IsDBNull(gCityDataView(lngIndex)("AreaCode")), gCityDataView(lngIndex)("AreaCode"), "X")
+                frm.PhoneCode = gCityDataView(lCityIndex)("DialPrefix") & "-" & IIf(Not IsDBNull(gCityDataView(lCityIndex)("AreaCode")), gCityDataView(lCityIndex)("AreaCode"), "X")
                 frm.HomeLocation = gHomeLocation
                 ' The title is blanked while the dialog is open and then restored from Tag. The
                 ' title must be back in place before Closing, because it is the key for the saved

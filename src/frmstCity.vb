@@ -11,33 +11,33 @@ Public Class frmstCity
         ' returns -1 and leaves every field as it was.
         Dim lRowIndex As Integer = gCityView.Find(iID)
         If lRowIndex >= 0 Then
-            Dim stCity As DataRowView
-            Dim ucb As EarthCoordinate
-            stCity = gCityView.Item(lRowIndex)
+            Dim lRow As DataRowView
+            Dim lCoordinate As EarthCoordinate
+            lRow = gCityView.Item(lRowIndex)
 
-            cmbCity.Text = stCity.Item("Name").ToString
-            cmbCountry.Text = stCity.Item("CountryName").ToString
+            cmbCity.Text = lRow.Item("Name").ToString
+            cmbCountry.Text = lRow.Item("CountryName").ToString
 
             ' This overload rounds to two decimals before splitting into degree and minute. The
             ' row-index overload passes the stored value unrounded.
-            ucb = DecimalToCoordinate(Math.Round(CType(stCity.Item("Latitude"), Double), 2), True)
-            cmbLatPole.Text = ucb.Pole.ToString.Substring(0, 1)
+            lCoordinate = DecimalToCoordinate(Math.Round(CType(lRow.Item("Latitude"), Double), 2), True)
+            cmbLatPole.Text = lCoordinate.Pole.ToString.Substring(0, 1)
             ' NumericUpDown throws when Value is outside its range: 0 to 90 for latitude degrees,
             ' 0 to 180 for longitude degrees and 0 to 59 for minutes.
-            nudLatDegree.Value = ucb.Degree
-            nudLatMinute.Value = ucb.Minute
+            nudLatDegree.Value = lCoordinate.Degree
+            nudLatMinute.Value = lCoordinate.Minute
 
-            ucb = DecimalToCoordinate(Math.Round(CType(stCity.Item("Longitude"), Double), 2), False)
-            cmbLongPole.Text = ucb.Pole.ToString.Substring(0, 1)
-            nudLongDegree.Value = ucb.Degree
-            nudLongMinute.Value = ucb.Minute
+            lCoordinate = DecimalToCoordinate(Math.Round(CType(lRow.Item("Longitude"), Double), 2), False)
+            cmbLongPole.Text = lCoordinate.Pole.ToString.Substring(0, 1)
+            nudLongDegree.Value = lCoordinate.Degree
+            nudLongMinute.Value = lCoordinate.Minute
 
-            cmbUTC.Text = stCity.Item("UTC").ToString
-            chkDST.Checked = Convert.ToBoolean(stCity.Item("DST"))
-            txtAirportCode.Text = stCity.Item("AirportCode").ToString
-            txtDialPrefix.Text = stCity.Item("DialPrefix").ToString
-            txtAreaCode.Text = stCity.Item("AreaCode").ToString
-            stCity = Nothing
+            cmbUTC.Text = lRow.Item("UTC").ToString
+            chkDST.Checked = Convert.ToBoolean(lRow.Item("DST"))
+            txtAirportCode.Text = lRow.Item("AirportCode").ToString
+            txtDialPrefix.Text = lRow.Item("DialPrefix").ToString
+            txtAreaCode.Text = lRow.Item("AreaCode").ToString
+            lRow = Nothing
         End If
     End Sub
     ''' <summary>
@@ -45,30 +45,30 @@ Public Class frmstCity
     ''' </summary>
     Private Sub ShowstCity(ByVal iRowIndex As Integer)
         If iRowIndex >= 0 Then
-            Dim stCity As DataRowView
-            Dim ucb As EarthCoordinate
+            Dim lRow As DataRowView
+            Dim lCoordinate As EarthCoordinate
 
-            stCity = gCityView.Item(iRowIndex)
+            lRow = gCityView.Item(iRowIndex)
 
-            cmbCity.Text = stCity.Item("Name").ToString
-            cmbCountry.Text = stCity.Item("CountryName").ToString
+            cmbCity.Text = lRow.Item("Name").ToString
+            cmbCountry.Text = lRow.Item("CountryName").ToString
 
-            ucb = DecimalToCoordinate(CType(stCity.Item("Latitude"), Double), True)
-            cmbLatPole.Text = ucb.Pole.ToString.Substring(0, 1)
-            nudLatDegree.Value = ucb.Degree
-            nudLatMinute.Value = ucb.Minute
+            lCoordinate = DecimalToCoordinate(CType(lRow.Item("Latitude"), Double), True)
+            cmbLatPole.Text = lCoordinate.Pole.ToString.Substring(0, 1)
+            nudLatDegree.Value = lCoordinate.Degree
+            nudLatMinute.Value = lCoordinate.Minute
 
-            ucb = DecimalToCoordinate(CType(stCity.Item("Longitude"), Double), False)
-            cmbLongPole.Text = ucb.Pole.ToString.Substring(0, 1)
-            nudLongDegree.Value = ucb.Degree
-            nudLongMinute.Value = ucb.Minute
+            lCoordinate = DecimalToCoordinate(CType(lRow.Item("Longitude"), Double), False)
+            cmbLongPole.Text = lCoordinate.Pole.ToString.Substring(0, 1)
+            nudLongDegree.Value = lCoordinate.Degree
+            nudLongMinute.Value = lCoordinate.Minute
 
-            cmbUTC.Text = stCity.Item("UTC").ToString
-            chkDST.Checked = Convert.ToBoolean(stCity.Item("DST"))
-            txtAirportCode.Text = stCity.Item("AirportCode").ToString
-            txtDialPrefix.Text = stCity.Item("DialPrefix").ToString
-            txtAreaCode.Text = stCity.Item("AreaCode").ToString
-            stCity = Nothing
+            cmbUTC.Text = lRow.Item("UTC").ToString
+            chkDST.Checked = Convert.ToBoolean(lRow.Item("DST"))
+            txtAirportCode.Text = lRow.Item("AirportCode").ToString
+            txtDialPrefix.Text = lRow.Item("DialPrefix").ToString
+            txtAreaCode.Text = lRow.Item("AreaCode").ToString
+            lRow = Nothing
         End If
     End Sub
     ''' <summary>
@@ -219,18 +219,18 @@ Public Class frmstCity
                     .Item("Name") = cmbCity.Text
                     .Item("CountryName") = cmbCountry.Text
 
-                    Dim ucb As EarthCoordinate
+                    Dim lCoordinate As EarthCoordinate
                     'Latitude
-                    ucb.Pole = IIf(cmbLatPole.Text = "N", EarthPole.North, EarthPole.South)
-                    ucb.Degree = nudLatDegree.Value
-                    ucb.Minute = nudLatMinute.Value
-                    .Item("Latitude") = CoordinateToDecimal(ucb)
+                    lCoordinate.Pole = IIf(cmbLatPole.Text = "N", EarthPole.North, EarthPole.South)
+                    lCoordinate.Degree = nudLatDegree.Value
+                    lCoordinate.Minute = nudLatMinute.Value
+                    .Item("Latitude") = CoordinateToDecimal(lCoordinate)
 
                     'Longitude
-                    ucb.Pole = IIf(cmbLongPole.Text = "E", EarthPole.East, EarthPole.West)
-                    ucb.Degree = nudLongDegree.Value
-                    ucb.Minute = nudLongMinute.Value
-                    .Item("Longitude") = CoordinateToDecimal(ucb)
+                    lCoordinate.Pole = IIf(cmbLongPole.Text = "E", EarthPole.East, EarthPole.West)
+                    lCoordinate.Degree = nudLongDegree.Value
+                    lCoordinate.Minute = nudLongMinute.Value
+                    .Item("Longitude") = CoordinateToDecimal(lCoordinate)
 
                     .Item("UTC") = cmbUTC.Text
                     ' DST is stored as a Boolean and read back with Convert.ToBoolean.

@@ -56,22 +56,22 @@ Partial Public Class frmstCountry
             Dim lRow As DataRowView = gCountryView.Item(i)
             cmbCountry.Text = CStr(lRow("Name"))
             txtFullName.Text = CStr(IIf(Not IsDBNull(lRow("FullName")), lRow("FullName").ToString, "Not known."))
-            Dim lNotification As String = CStr(IIf(Not IsDBNull(lRow("EmergencyNumbers")), lRow("EmergencyNumbers"), "Not known."))
+            Dim lEmergencyNumber As String = CStr(IIf(Not IsDBNull(lRow("EmergencyNumbers")), lRow("EmergencyNumbers"), "Not known."))
             ' Emergency numbers are stored as "ambulance|fire|police", the same order btnSave
             ' writes them. A single value with no separator, including "Not known.", fills all
             ' three boxes.
-            Dim lNotifications() As String = lNotification.Split(CChar("|"))
+            Dim lEmergencyNumbers() As String = lEmergencyNumber.Split(CChar("|"))
             txtAmbulance.Text = ""
             txtFire.Text = ""
             txtPolice.Text = ""
-            If lNotifications.Length > 1 Then
-                txtAmbulance.Text = CStr(IIf(lNotifications(0) <> "", lNotifications(0), "Not known."))
-                txtFire.Text = CStr(IIf(lNotifications(1) <> "", lNotifications(1), "Not known."))
-                txtPolice.Text = CStr(IIf(lNotifications(2) <> "", lNotifications(2), "Not known."))
+            If lEmergencyNumbers.Length > 1 Then
+                txtAmbulance.Text = CStr(IIf(lEmergencyNumbers(0) <> "", lEmergencyNumbers(0), "Not known."))
+                txtFire.Text = CStr(IIf(lEmergencyNumbers(1) <> "", lEmergencyNumbers(1), "Not known."))
+                txtPolice.Text = CStr(IIf(lEmergencyNumbers(2) <> "", lEmergencyNumbers(2), "Not known."))
             Else
-                txtAmbulance.Text = lNotifications(0)
-                txtFire.Text = lNotifications(0)
-                txtPolice.Text = lNotifications(0)
+                txtAmbulance.Text = lEmergencyNumbers(0)
+                txtFire.Text = lEmergencyNumbers(0)
+                txtPolice.Text = lEmergencyNumbers(0)
             End If
             txtCurrency.Text = CStr(lRow("Currency"))
             txtRate.Text = CStr(lRow("Rate"))
