@@ -14,7 +14,6 @@ Public Class NotificationList
     ''' week becomes 16:00 today.
     ''' </summary>
     Public Shared Function GetTime(ByVal iNotificationTime As DateTime) As DateTime
-        Dim oTimeCalculator As New TimeCalculator
         Dim dtmTime As DateTime
         dtmTime = iNotificationTime
         If dtmTime <= Now Then

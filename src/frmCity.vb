@@ -69,12 +69,11 @@ Public Class frmCity
     ''' </summary>
     Private Sub frmCity_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim oClac As New TimeCalculator()
             txtCountry.Text = gLocation.Region
             txtCity.Text = gLocation.Name
             ' Shows the coordinate both ways. For example, 51.5074 rounds to 51.51.
-            txtLatitude.Text = DecimalToCoordinate(gLocation.Latitude, True).ToShortCoordinateString & " Or " & Math.Round(CDbl(gLocation.Latitude), 2).ToString
-            txtLongitude.Text = DecimalToCoordinate(gLocation.Longitude, False).ToShortCoordinateString & " Or " & Math.Round(CDbl(gLocation.Longitude), 2).ToString
+            txtLatitude.Text = DecimalToCoordinate(gLocation.Latitude, True).ToShortCoordinateString & " Or " & Math.Round(gLocation.Latitude, 2).ToString
+            txtLongitude.Text = DecimalToCoordinate(gLocation.Longitude, False).ToShortCoordinateString & " Or " & Math.Round(gLocation.Longitude, 2).ToString
             txtUTC.Text = gLocation.UTC
             ' When daylight time is observed, txtDST shows "True". Otherwise the dates show "NA".
             If gLocation.DayLightTime Then

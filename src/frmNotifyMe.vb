@@ -375,7 +375,7 @@ Public Class frmNotifyMe
                     .Item("City") = Me.cmbCity.Text
                     .Item("UTC") = Me.cmbCity.SelectedValue
 
-                    NotifyTime = CDate(CDate(Me.dtpDate.Value).ToShortDateString + " " + CDate(Me.dtpTime.Value).ToShortTimeString)
+                    NotifyTime = CDate(Me.dtpDate.Value.ToShortDateString + " " + Me.dtpTime.Value.ToShortTimeString)
                     ' The date and the time are stored in separate columns, and
                     ' ShowNotificationList joins them again.
                     .Item("Date") = CDate(NotifyTime.ToShortDateString)

@@ -50,7 +50,6 @@ Public Class frmTimeConverter
 #Region " Methods "
 
 	Private Sub ConvertTime(ByVal iGraphics As Drawing.Graphics)
-		Dim sRegion As String
 		Dim vLocation As PocketPCLibrary.GEOCalculator.Location
 		' Index 0 treats the picker time as home time and shows the city; index 1 treats it as
 		' city time and shows home. Any other index, including -1 before a selection exists,
@@ -73,21 +72,20 @@ Public Class frmTimeConverter
 		' background image. The time and date text falls inside it, so redrawing it wipes the
 		' previous text before new text is drawn. With a form height of 268 and a clock 120
 		' high, it starts at y = 199.
-		Dim vDisplaySlice As New Point(CDbl((Me.Width - gEarth.Width) / 2), CDbl((Me.Height + gLargeClock.Height) / 2) + 5)
+		Dim vDisplaySlice As New Point((Me.Width - gEarth.Width) / 2, (Me.Height + gLargeClock.Height) / 2 + 5)
 		iGraphics.DrawImage(gEarth, vDisplaySlice.X, vDisplaySlice.Y, New System.Drawing.Rectangle(0, vDisplaySlice.Y, gEarth.Width, 40), Drawing.GraphicsUnit.Pixel)
 		' This band ends at the clock's top edge and holds the region and name text, which it
 		' clears in the same way.
-		vDisplaySlice = New Point(CDbl((Me.Width - gEarth.Width) / 2), CDbl((Me.Height - gLargeClock.Height) / 2) - 40)
+		vDisplaySlice = New Point((Me.Width - gEarth.Width) / 2, (Me.Height - gLargeClock.Height) / 2 - 40)
 		iGraphics.DrawImage(gEarth, vDisplaySlice.X, vDisplaySlice.Y, New System.Drawing.Rectangle(0, vDisplaySlice.Y, gEarth.Width, 40), Drawing.GraphicsUnit.Pixel)
 		If Me.Height >= ME_DEF_HEIGHT Then
-			sRegion = vLocation.Region
-			Write(sRegion, New Font("Times New Roman", 8, FontStyle.Bold), New Point(CDbl(Me.Width / 2), CDbl((Me.Height / 2) - (gLargeClock.Height / 2) - 25)), Color.Black, iGraphics) 'Region
-			Write(vLocation.Name, New Font("Times New Roman", 8, FontStyle.Bold), New Point(CDbl(Me.Width / 2), CDbl((Me.Height / 2) - (gLargeClock.Height / 2) - 10)), Color.Black, iGraphics) 'Name
+			Write(vLocation.Region, New Font("Times New Roman", 8, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) - (gLargeClock.Height / 2) - 25), Color.Black, iGraphics) 'Region
+			Write(vLocation.Name, New Font("Times New Roman", 8, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) - (gLargeClock.Height / 2) - 10), Color.Black, iGraphics) 'Name
 		End If
 
 		SetClockTime(gTime, Me.Size, New Size(120, 120), New Pen(Color.Black), New Pen(Color.Black), iGraphics)
-		Write(gTime.ToShortTimeString, New Font("Times New Roman", 8, FontStyle.Bold), New Point(CDbl(Me.Size.Width / 2), CDbl((Me.Size.Height / 2) + (gLargeClock.Height / 2) + 10)), Color.Black, iGraphics) 'Time
-		Write(gTime.ToLongDateString, New Font("Times New Roman", 8, FontStyle.Bold), New Point(CDbl(Me.Size.Width / 2), CDbl((Me.Size.Height / 2) + (gLargeClock.Height / 2) + 22)), Color.Black, iGraphics) 'Date
+		Write(gTime.ToShortTimeString, New Font("Times New Roman", 8, FontStyle.Bold), New Point(Me.Size.Width / 2, (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 10), Color.Black, iGraphics) 'Time
+		Write(gTime.ToLongDateString, New Font("Times New Roman", 8, FontStyle.Bold), New Point(Me.Size.Width / 2, (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 22), Color.Black, iGraphics) 'Date
 	End Sub
 
 #End Region
@@ -190,7 +188,7 @@ Public Class frmTimeConverter
 	'================================================================================
 	Private Sub frmTimeConverter_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
 		' Drawing order matters: background, then clock face, then the converted time on top.
-		Dim vDisplaySlice As New Point(CDbl((Me.Width - gEarth.Width) / 2), 0)
+		Dim vDisplaySlice As New Point((Me.Width - gEarth.Width) / 2, 0)
 		SetBackGround(gEarth, vDisplaySlice, e.Graphics)
 		SetClock(gLargeClock, Me.Size, e.Graphics)
 		ConvertTime(e.Graphics)

@@ -109,7 +109,7 @@ Public Class frmTimeTeller
             If gPreserve.Equals(lPreserve) = False Then
                 ' Me.Text is the storage key here and in Load, so changing the form title loses
                 ' the saved state.
-                SerializeObject(Me.Text, CType(lPreserve, Object), GetType(TimeTeller))
+                SerializeObject(Me.Text, lPreserve, GetType(TimeTeller))
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)

@@ -75,7 +75,6 @@ Public Class frmWorldClock
     ''' </summary>
     Private Sub LoadData()
         Dim locSequence As Integer
-        Dim dateTime1 As Date
 
         Dim currentDate As Date
         Dim currentTime As Date
@@ -115,8 +114,7 @@ Public Class frmWorldClock
             ' Rebuilds the notification as today's date plus the stored time of day, via strings
             ' in the current culture's short formats. Seconds are dropped: a stored 07:30:45
             ' becomes today at 7:30 AM.
-            dateTime1 = CDate(currentDate.ToShortDateString & " " & currentTime.ToShortTimeString)
-            gNotifyTime1 = dateTime1
+            gNotifyTime1 = CDate(currentDate.ToShortDateString & " " & currentTime.ToShortTimeString)
             lblNotifyTime1.Text = gNotifyTime1.ToShortTimeString
 
             ' Description and Active must not be DBNull, because the casts throw. The exception
@@ -156,8 +154,7 @@ Public Class frmWorldClock
 
             currentDate = Now
             currentTime = CDate(dataRow("Time"))
-            dateTime1 = CDate(currentDate.ToShortDateString & " " & currentTime.ToShortTimeString)
-            gNotifyTime2 = dateTime1
+            gNotifyTime2 = CDate(currentDate.ToShortDateString & " " & currentTime.ToShortTimeString)
             lblNotifyTime2.Text = gNotifyTime2.ToShortTimeString
 
             gNotifyDscription2 = CType(dataRow("Description"), String)
@@ -190,8 +187,7 @@ Public Class frmWorldClock
 
             currentDate = Now
             currentTime = CDate(dataRow("Time"))
-            dateTime1 = CDate(currentDate.ToShortDateString & " " & currentTime.ToShortTimeString)
-            gNotifyTime3 = dateTime1
+            gNotifyTime3 = CDate(currentDate.ToShortDateString & " " & currentTime.ToShortTimeString)
             lblNotifyTime3.Text = gNotifyTime3.ToShortTimeString
 
             gNotifyDscription3 = CType(dataRow("Description"), String)
@@ -224,8 +220,7 @@ Public Class frmWorldClock
 
             currentDate = Now
             currentTime = CDate(dataRow("Time"))
-            dateTime1 = CDate(currentDate.ToShortDateString & " " & currentTime.ToShortTimeString)
-            gNotifyTime4 = dateTime1
+            gNotifyTime4 = CDate(currentDate.ToShortDateString & " " & currentTime.ToShortTimeString)
             lblNotifyTime4.Text = gNotifyTime4.ToShortTimeString
 
             gNotifyDscription4 = CType(dataRow("Description"), String)

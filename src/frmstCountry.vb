@@ -60,7 +60,7 @@ Partial Public Class frmstCountry
             ' Emergency numbers are stored as "ambulance|fire|police", the same order btnSave
             ' writes them. A single value with no separator, including "Not known.", fills all
             ' three boxes.
-            Dim lEmergencyNumbers() As String = lEmergencyNumber.Split(CChar("|"))
+            Dim lEmergencyNumbers() As String = lEmergencyNumber.Split("|"c)
             txtAmbulance.Text = ""
             txtFire.Text = ""
             txtPolice.Text = ""
