@@ -313,14 +313,14 @@ Public Module Common
     ' The minute hand moves 6 degrees per minute. Subtracting from 90 turns a clockwise angle from
     ' twelve into the angle GetPoint expects. Minute 15 gives 90 - 90 = 0, which points right.
     lAngle = iTime.Minute * 6
-    lPoint = GetPoint(90 - lAngle, lArcRadius / 1.1, lCenter)
+    lPoint = GetPoint(NORTH_ANGLE - lAngle, lArcRadius / 1.1, lCenter)
     iGraphics.DrawLine(iMinutePen, lCenter.X, lCenter.Y, lPoint.X, lPoint.Y)
 
     ' The hour hand moves 30 degrees per hour and uses fractional hours so it sits between marks.
     ' A 24-hour value wraps: 14.5 hours gives 435 degrees, the same as 75, which is the 2:30
     ' position.
     lRadian = iTime.TimeOfDay.TotalHours * 30
-    lPoint = GetPoint(90 - lRadian, lArcRadius / 1.3, lCenter)
+    lPoint = GetPoint(NORTH_ANGLE - lRadian, lArcRadius / 1.3, lCenter)
     iGraphics.DrawLine(iHourPen, lCenter.X, lCenter.Y, lPoint.X, lPoint.Y)
 
     lBackshad.Color = Color.Black
@@ -354,11 +354,11 @@ Public Module Common
 
 
         lAngle = iTime.Minute * 6
-        lPoint = GetPoint(90 - lAngle, lArcRadius / 1.1, lCenter)
+        lPoint = GetPoint(NORTH_ANGLE - lAngle, lArcRadius / 1.1, lCenter)
         iGraphics.DrawLine(iMinutePen, lCenter.X, lCenter.Y, lPoint.X, lPoint.Y)
 
         lRadian = iTime.TimeOfDay.TotalHours * 30
-        lPoint = GetPoint(90 - lRadian, lArcRadius / 1.3, lCenter)
+        lPoint = GetPoint(NORTH_ANGLE - lRadian, lArcRadius / 1.3, lCenter)
         iGraphics.DrawLine(iHourPen, lCenter.X, lCenter.Y, lPoint.X, lPoint.Y)
 
         lBackshad.Color = Color.Black
@@ -390,15 +390,15 @@ Public Module Common
         DrawFillCircle(lCenter, CInt(lArcRadius / 1.05), lBackshad, iGraphics)
 
         lAngle = iTime.Minute * 6
-        lPoint = GetPoint(90 - lAngle, lArcRadius / 1.1, lCenter)
+        lPoint = GetPoint(NORTH_ANGLE - lAngle, lArcRadius / 1.1, lCenter)
         iGraphics.DrawLine(iMinutePen, lCenter.X, lCenter.Y, lPoint.X, lPoint.Y)
 
         lRadian = iTime.TimeOfDay.TotalHours * 30
-        lPoint = GetPoint(90 - lRadian, lArcRadius / 1.3, lCenter)
+        lPoint = GetPoint(NORTH_ANGLE - lRadian, lArcRadius / 1.3, lCenter)
         iGraphics.DrawLine(iHourPen, lCenter.X, lCenter.Y, lPoint.X, lPoint.Y)
 
         lAngle = iTime.Second * 6
-        lPoint = GetPoint(90 - lAngle, lArcRadius / 1.1, lCenter)
+        lPoint = GetPoint(NORTH_ANGLE - lAngle, lArcRadius / 1.1, lCenter)
         iGraphics.DrawLine(iSecondPen, lCenter.X, lCenter.Y, lPoint.X, lPoint.Y)
 
         lBackshad.Color = Color.Black
@@ -434,7 +434,7 @@ Public Module Common
             WriteString(CStr(lIndex), _
                         lHourFont, _
                         iSize, _
-                        GetPoint((90) - (15 * lIndex), iRadius - 5, New Point(iCenter.X - 4, iCenter.Y - 5)), _
+                        GetPoint(NORTH_ANGLE - (15 * lIndex), iRadius - 5, New Point(iCenter.X - 4, iCenter.Y - 5)), _
                         iGraphics)
         Next
 
@@ -443,7 +443,7 @@ Public Module Common
         ' part, nothing is drawn. iSunRise is ByVal, so the caller's value is not changed.
         Do Until iSunRise > iSunSet
             iSunRise = iSunRise.AddMinutes(1)
-            lPoint = GetPoint(90 - (iSunRise.TimeOfDay.TotalHours * 15), iRadius - 12, iCenter)
+            lPoint = GetPoint(NORTH_ANGLE - (iSunRise.TimeOfDay.TotalHours * 15), iRadius - 12, iCenter)
             iGraphics.DrawLine(lHourPen, iCenter.X, iCenter.Y, lPoint.X, lPoint.Y)
         Loop
 
@@ -497,7 +497,7 @@ Public Module Common
 
         WriteString("W", New Font(ENGLISH_FONT, 6, FontStyle.Regular), iSize, New Point(lPoint.X - 10, lPoint.Y - 6), e.Graphics)
 
-        lPoint = GetPoint(90, iRadius, iCenter)
+        lPoint = GetPoint(NORTH_ANGLE, iRadius, iCenter)
         e.Graphics.DrawLine(lpen, iCenter.X, iCenter.Y, lPoint.X, lPoint.Y)
         WriteString("N", New Font(ENGLISH_FONT, 6, FontStyle.Regular), iSize, New Point(lPoint.X - 2, lPoint.Y - 10), e.Graphics)
 

@@ -233,7 +233,7 @@ Public Class TimeCalculator
             ' Mar (K = 0) and 10 Mar (K = 1), and 10 Mar is returned.
             Dim daysinmonth As Int16 = 0
             For K As Int16 = 0 To 2
-                For i As Integer = 1 To 7
+                For i As Integer = 1 To DAYS_IN_WEEK
                     daysinmonth = daysinmonth + 1
                     Dim extractdate As Date = CType((iYear & "," & iDST.Month & "," & daysinmonth), Date)
                     If extractdate.DayOfWeek = iDST.DayofWeek Then

@@ -44,19 +44,19 @@ Public Class frmDirectionTeller
         iGraphics.DrawLine(lPen, lMiddlePoint.X, lMiddlePoint.Y, lPoint.X, lPoint.Y)
         ' The label offsets differ for each arm so that each letter sits just past the end of its
         ' line.
-        Common.WriteString("E", New Font("Times New Roman", 9, FontStyle.Bold), Common.gEarth.Size, New Point(lPoint.X + 3, lPoint.Y - 8), iGraphics)
+        Common.WriteString("E", New Font(ENGLISH_FONT, SUB_SUB_HEADER, FontStyle.Bold), Common.gEarth.Size, New Point(lPoint.X + 3, lPoint.Y - 8), iGraphics)
         '################################################################################################################
         lPoint = Common.GetPoint(90, 50, lMiddlePoint)
         iGraphics.DrawLine(lPen, lMiddlePoint.X, lMiddlePoint.Y, lPoint.X, lPoint.Y)
-        Common.WriteString("N", New Font("Times New Roman", 9, FontStyle.Bold), Common.gEarth.Size, New Point(lPoint.X - 3, lPoint.Y - 12), iGraphics)
+        Common.WriteString("N", New Font(ENGLISH_FONT, SUB_SUB_HEADER, FontStyle.Bold), Common.gEarth.Size, New Point(lPoint.X - 3, lPoint.Y - 12), iGraphics)
         '################################################################################################################
         lPoint = Common.GetPoint(180, 50, lMiddlePoint)
         iGraphics.DrawLine(lPen, lMiddlePoint.X, lMiddlePoint.Y, lPoint.X, lPoint.Y)
-        Common.WriteString("W", New Font("Times New Roman", 9, FontStyle.Bold), Common.gEarth.Size, New Point(lPoint.X - 12, lPoint.Y - 8), iGraphics)
+        Common.WriteString("W", New Font(ENGLISH_FONT, SUB_SUB_HEADER, FontStyle.Bold), Common.gEarth.Size, New Point(lPoint.X - 12, lPoint.Y - 8), iGraphics)
         '################################################################################################################
         lPoint = Common.GetPoint(270, 50, lMiddlePoint)
         iGraphics.DrawLine(lPen, lMiddlePoint.X, lMiddlePoint.Y, lPoint.X, lPoint.Y)
-        Common.WriteString("S", New Font("Times New Roman", 9, FontStyle.Bold), Common.gEarth.Size, New Point(lPoint.X - 3, lPoint.Y), iGraphics)
+        Common.WriteString("S", New Font(ENGLISH_FONT, SUB_SUB_HEADER, FontStyle.Bold), Common.gEarth.Size, New Point(lPoint.X - 3, lPoint.Y), iGraphics)
         '################################################################################################################
         Dim lCalculate As New TimeCalculator
         Dim lDirection As Single
@@ -81,8 +81,8 @@ Public Class frmDirectionTeller
         lConvert = New Conversion
         ' The two text lines sit below half the large clock height, 12 and 24 pixels down, so they
         ' are 12 pixels apart.
-        Common.Write("Dircetion ~ " + ConvertToDMSFormat(lDirection) + " (From TalsaTor)", New Font("Times New Roman", 8, FontStyle.Bold), New Point(CInt(Me.Size.Width / 2), CInt(Me.Size.Height / 2 + Common.gLargeClock.Height / 2 + 12)), Color.Black, iGraphics)
-        Common.Write("Distance ~ " + CStr(lDistance) + " km or " + CStr(Math.Round(lConvert.Mile_Kilometer(lDistance, Conversion.ConversionType.Down), 2)) + " mile", New Font("Times New Roman", 8, FontStyle.Bold), New Point(CInt(Me.Size.Width / 2), CInt(Me.Size.Height / 2 + Common.gLargeClock.Height / 2 + 24)), Color.Black, iGraphics)
+        Common.Write("Dircetion ~ " + ConvertToDMSFormat(lDirection) + " (From TalsaTor)", New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(CInt(Me.Size.Width / 2), CInt(Me.Size.Height / 2 + Common.gLargeClock.Height / 2 + 12)), Color.Black, iGraphics)
+        Common.Write("Distance ~ " + CStr(lDistance) + " km or " + CStr(Math.Round(lConvert.Mile_Kilometer(lDistance, Conversion.ConversionType.Down), 2)) + " mile", New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(CInt(Me.Size.Width / 2), CInt(Me.Size.Height / 2 + Common.gLargeClock.Height / 2 + 24)), Color.Black, iGraphics)
         '################################################################################################################
         lPen.Dispose()
         '################################################################################################################

@@ -145,7 +145,7 @@ Public Class frmNotifyMe
             If (Me.txtType.Text = NotificationType.Daily.ToString) Then
                 SetDayString(rowView.Item("Days").ToString, lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
             Else
-                SetDayString("0|0|0|0|0|0|0", lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
+                SetDayString(CLR_DAY_STRING, lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
             End If
             Me.cmbCity.Text = rowView.Item("City")
             ' The Date column supplies only the day and the Time column only the clock time; both
@@ -180,7 +180,7 @@ Public Class frmNotifyMe
             If (Me.txtType.Text = NotificationType.Daily.ToString) Then
                 SetDayString(rowView.Item("Days").ToString, lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
             Else
-                SetDayString("0|0|0|0|0|0|0", lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
+                SetDayString(CLR_DAY_STRING, lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
             End If
 
             NotifyTime = CDate(CDate(rowView.Item("Date")).ToShortDateString + " " + CDate(rowView.Item("Time")).ToShortTimeString)
@@ -297,7 +297,7 @@ Public Class frmNotifyMe
 
                 Case NotificationType.Daily.ToString
                     Me.dtpDate.Visible = False
-                    SetDayString("-1|-1|-1|-1|-1|-1|-1", lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
+                    SetDayString(SELECT_DAY_STRING, lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
                     EnableDayLable(True)
                     Me.dtpTime.CustomFormat = "hh:mm tt"
 
@@ -397,7 +397,7 @@ Public Class frmNotifyMe
                     If Me.txtType.Text.ToLower = NotificationType.Daily.ToString.ToLower Then
                         .Item("Days") = GetDayString(lblMonday, lblTuesday, lblWednesday, lblThursday, lblFriday, lblSaturday, lblSunday)
                     Else
-                        .Item("Days") = "0|0|0|0|0|0|0"
+                        .Item("Days") = CLR_DAY_STRING
                     End If
                     .Item("Description") = Me.txtDescription.Text
                 End With

@@ -79,13 +79,13 @@ Public Class frmTimeConverter
 		vDisplaySlice = New Point((Me.Width - gEarth.Width) / 2, (Me.Height - gLargeClock.Height) / 2 - 40)
 		iGraphics.DrawImage(gEarth, vDisplaySlice.X, vDisplaySlice.Y, New System.Drawing.Rectangle(0, vDisplaySlice.Y, gEarth.Width, 40), Drawing.GraphicsUnit.Pixel)
 		If Me.Height >= ME_DEF_HEIGHT Then
-			Write(vLocation.Region, New Font("Times New Roman", 8, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) - (gLargeClock.Height / 2) - 25), Color.Black, iGraphics) 'Region
-			Write(vLocation.Name, New Font("Times New Roman", 8, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) - (gLargeClock.Height / 2) - 10), Color.Black, iGraphics) 'Name
+			Write(vLocation.Region, New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) - (gLargeClock.Height / 2) - 25), Color.Black, iGraphics) 'Region
+			Write(vLocation.Name, New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) - (gLargeClock.Height / 2) - 10), Color.Black, iGraphics) 'Name
 		End If
 
 		SetClockTime(gTime, Me.Size, New Size(120, 120), New Pen(Color.Black), New Pen(Color.Black), iGraphics)
-		Write(gTime.ToShortTimeString, New Font("Times New Roman", 8, FontStyle.Bold), New Point(Me.Size.Width / 2, (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 10), Color.Black, iGraphics) 'Time
-		Write(gTime.ToLongDateString, New Font("Times New Roman", 8, FontStyle.Bold), New Point(Me.Size.Width / 2, (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 22), Color.Black, iGraphics) 'Date
+		Write(gTime.ToShortTimeString, New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(Me.Size.Width / 2, (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 10), Color.Black, iGraphics) 'Time
+		Write(gTime.ToLongDateString, New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(Me.Size.Width / 2, (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 22), Color.Black, iGraphics) 'Date
 	End Sub
 
 #End Region
@@ -157,7 +157,7 @@ Public Class frmTimeConverter
 			' gGraphics, so gGraphics must be created first.
 			cmbCity.DataSource = gCityView
 
-			tmrClock.Interval = 1000
+			tmrClock.Interval = ONE_SECOND
 			tmrClock.Enabled = False
 
 			dtpTime.Format = DateTimePickerFormat.Custom

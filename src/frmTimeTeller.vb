@@ -136,7 +136,7 @@ Public Class frmTimeTeller
             cmbCity.DataSource = gCityView
             cmbFunctionality.DataSource = Functionality
             ' One tick per second, which matches the seconds shown by ToLongTimeString.
-            tmrClock.Interval = 1000
+            tmrClock.Interval = ONE_SECOND
             ' The timer stays off until the view is known; only view 0 runs it.
             tmrClock.Enabled = False
             dtpDate.Value = Now
@@ -173,8 +173,8 @@ Public Class frmTimeTeller
                 Case 0
                     SetBackGround(gEarth, loc1, e.Graphics)
                     If Me.Height >= ME_DEF_HEIGHT Then
-                        Write(gVisitLocation.Region, New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) - (gLargeClock.Height / 2) - 25), Color.Black, e.Graphics)
-                        Write(gVisitLocation.Name, New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) - (gLargeClock.Height / 2) - 10), Color.Black, e.Graphics)
+                        Write(gVisitLocation.Region, New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) - (gLargeClock.Height / 2) - 25), Color.Black, e.Graphics)
+                        Write(gVisitLocation.Name, New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) - (gLargeClock.Height / 2) - 10), Color.Black, e.Graphics)
                     End If
                     SetClock(gLargeClock, Me.Size, e.Graphics)
                     ' Runs after SetVisitLocation, so in this view the DST flag follows the visit
@@ -184,67 +184,67 @@ Public Class frmTimeTeller
                     Dim sunrise As Date = TimeCalculator.GetTime(TimeCalculator.Position.SunRise, gVisitLocation, dtpDate.Value).Time
                     SetClock(gLargeClock, Me.Size, e.Graphics)
                     SetClockTime(sunrise, Me.Size, New Drawing.Size(120, 120), New Pen(Color.Black), New Pen(Color.Black), e.Graphics)
-                    Write(sunrise.ToShortTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) + (gLargeClock.Height / 2) + 7), Color.Black, e.Graphics)
+                    Write(sunrise.ToShortTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) + (gLargeClock.Height / 2) + 7), Color.Black, e.Graphics)
                 Case 2
                     Dim sunset As Date = TimeCalculator.GetTime(TimeCalculator.Position.SunSet, gVisitLocation, dtpDate.Value).Time
                     SetClock(gLargeClock, Me.Size, e.Graphics)
                     SetClockTime(sunset, Me.Size, New Drawing.Size(120, 120), New Pen(Color.Black), New Pen(Color.Black), e.Graphics)
-                    Write(sunset.ToShortTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) + (gLargeClock.Height / 2) + 7), Color.Black, e.Graphics)
+                    Write(sunset.ToShortTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) + (gLargeClock.Height / 2) + 7), Color.Black, e.Graphics)
                 Case 3
                     'Mid Day 
                     Dim MidDay As Date = TimeCalculator.GetTime(TimeCalculator.Position.MidDay, gVisitLocation, dtpDate.Value).Time
                     SetBackGround(gEarth, loc1, e.Graphics)
                     SetClock(gLargeClock, Me.Size, e.Graphics)
                     SetClockTime(MidDay, Me.Size, New Drawing.Size(120, 120), New Pen(Color.Black), New Pen(Color.Black), e.Graphics)
-                    Write(MidDay.ToShortTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) + (gLargeClock.Height / 2) + 7), Color.Black, e.Graphics)
+                    Write(MidDay.ToShortTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(Me.Width / 2, (Me.Height / 2) + (gLargeClock.Height / 2) + 7), Color.Black, e.Graphics)
                 Case 4
                     'Astronomical
                     loc1 = New Point((Me.Width / 2) - (gSmallClock.Width * 1.5), (Me.Height / 2) - (gSmallClock.Height / 2))
                     SetClock(gSmallClock, loc1, e.Graphics)
                     Dim sun As Date = TimeCalculator.GetTime(TimeCalculator.Position.MT_Astronomical, gVisitLocation, dtpDate.Value).Time
                     SetClockTime(sun, loc1, New Drawing.Size(80, 80), New Pen(Color.Black), New Pen(Color.Black), e.Graphics)
-                    Write("Astronomical", New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
-                    Write(sun.ToShortTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
+                    Write("Astronomical", New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
+                    Write(sun.ToShortTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
 
                     'Nautical
                     loc1 = New Point((Me.Width / 2) - gSmallClock.Width / 2, (Me.Height / 2) - (gSmallClock.Height / 2))
                     SetClock(gSmallClock, loc1, e.Graphics)
                     sun = TimeCalculator.GetTime(TimeCalculator.Position.MT_Nautical, gVisitLocation, dtpDate.Value).Time
                     SetClockTime(sun, loc1, New Drawing.Size(80, 80), New Pen(Color.Black), New Pen(Color.Black), e.Graphics)
-                    Write("Nautical", New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
-                    Write(sun.ToShortTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
+                    Write("Nautical", New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
+                    Write(sun.ToShortTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
 
                     'Civil
                     loc1 = New Point((Me.Width / 2) + gSmallClock.Width / 2, (Me.Height / 2) - (gSmallClock.Height / 2))
                     SetClock(gSmallClock, loc1, e.Graphics)
                     sun = TimeCalculator.GetTime(TimeCalculator.Position.MT_Civil, gVisitLocation, dtpDate.Value).Time
                     SetClockTime(sun, loc1, New Drawing.Size(80, 80), New Pen(Color.Black), New Pen(Color.Black), e.Graphics)
-                    Write("Civil", New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
-                    Write(sun.ToShortTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
+                    Write("Civil", New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
+                    Write(sun.ToShortTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
                 Case 5
                     'Astronomical
                     loc1 = New Point((Me.Width / 2) - (gSmallClock.Width * 1.5), (Me.Height / 2) - (gSmallClock.Height / 2))
                     SetClock(gSmallClock, loc1, e.Graphics)
                     Dim sun As Date = TimeCalculator.GetTime(TimeCalculator.Position.ET_Astronomical, gVisitLocation, dtpDate.Value).Time
                     SetClockTime(sun, loc1, New Drawing.Size(80, 80), New Pen(Color.Black), New Pen(Color.Black), e.Graphics)
-                    Write("Astronomical", New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
-                    Write(sun.ToShortTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
+                    Write("Astronomical", New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
+                    Write(sun.ToShortTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
 
                     'Nautical
                     loc1 = New Point((Me.Width / 2) - gSmallClock.Width / 2, (Me.Height / 2) - (gSmallClock.Height / 2))
                     SetClock(gSmallClock, loc1, e.Graphics)
                     sun = TimeCalculator.GetTime(TimeCalculator.Position.ET_Nautical, gVisitLocation, dtpDate.Value).Time
                     SetClockTime(sun, loc1, New Drawing.Size(80, 80), New Pen(Color.Black), New Pen(Color.Black), e.Graphics)
-                    Write("Nautical", New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
-                    Write(sun.ToShortTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
+                    Write("Nautical", New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
+                    Write(sun.ToShortTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
 
                     'Civil
                     loc1 = New Point((Me.Width / 2) + gSmallClock.Width / 2, (Me.Height / 2) - (gSmallClock.Height / 2))
                     SetClock(gSmallClock, loc1, e.Graphics)
                     sun = TimeCalculator.GetTime(TimeCalculator.Position.ET_Civil, gVisitLocation, dtpDate.Value).Time
                     SetClockTime(sun, loc1, New Drawing.Size(80, 80), New Pen(Color.Black), New Pen(Color.Black), e.Graphics)
-                    Write("Civil", New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
-                    Write(sun.ToShortTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
+                    Write("Civil", New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y - 10), Color.Black, e.Graphics)
+                    Write(sun.ToShortTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(loc1.X + gSmallClock.Width / 2, loc1.Y + gSmallClock.Height + 10), Color.Black, e.Graphics)
                 Case 6
                     'Daylight and night 
                     Dim sunrise As Date = TimeCalculator.GetTime(TimeCalculator.Position.SunRise, gVisitLocation, dtpDate.Value).Time
@@ -253,7 +253,7 @@ Public Class frmTimeTeller
                     DrawFillSunHour(sunrise, sunset, New Point(Me.Width / 2, Me.Height / 2), RADIUS, New SolidBrush(Color.WhiteSmoke), Me.Size, e.Graphics)
                     ' Day length is the TimeSpan between the two times; sunrise 06:12 and sunset
                     ' 18:45 give "12:33:00".
-                    Write((sunset.Subtract(sunrise)).ToString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(Me.Size.Width / 2, (Me.Size.Height / 2) + RADIUS + 8), Color.Black, e.Graphics)
+                    Write((sunset.Subtract(sunrise)).ToString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(Me.Size.Width / 2, (Me.Size.Height / 2) + RADIUS + 8), Color.Black, e.Graphics)
                     Me.ResumeLayout()
             End Select
 
@@ -274,21 +274,21 @@ Public Class frmTimeTeller
             ' The source strip starts at the same Y as the destination, and the earth bitmap is
             ' drawn at Y 0 with this X, so the patch exactly covers the old text.
             iGraphics.DrawImage(gEarth, loc1.X, loc1.Y, New Rectangle(0, loc1.Y, gEarth.Width, 40), GraphicsUnit.Pixel)
-            Write(localTime.ToLongTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point(Me.Size.Width / 2, (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 10), Color.Black, iGraphics)
-            Write(localTime.ToLongDateString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point((Me.Size.Width / 2), (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 25), Color.Black, iGraphics)
+            Write(localTime.ToLongTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point(Me.Size.Width / 2, (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 10), Color.Black, iGraphics)
+            Write(localTime.ToLongDateString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point((Me.Size.Width / 2), (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 25), Color.Black, iGraphics)
         Else
             ' On an ordinary tick only the 10 pixel strip behind the time line is restored, which
             ' keeps the once-per-second redraw small.
             If gPreserveDate.ToShortDateString = localTime.ToShortDateString Then
                 iGraphics.DrawImage(gEarth, loc1.X, loc1.Y, New Rectangle(0, loc1.Y, gEarth.Width, 10), GraphicsUnit.Pixel)
-                Write(localTime.ToLongTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point((Me.Size.Width / 2), (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 10), Color.Black, iGraphics)
+                Write(localTime.ToLongTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point((Me.Size.Width / 2), (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 10), Color.Black, iGraphics)
             Else
                 ' Once the local date rolls over, the taller 40 pixel strip is restored so the
                 ' date line is redrawn as well.
                 gPreserveDate = localTime
                 iGraphics.DrawImage(gEarth, loc1.X, loc1.Y, New Rectangle(0, loc1.Y, gEarth.Width, 40), GraphicsUnit.Pixel)
-                Write(localTime.ToLongTimeString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point((Me.Size.Width / 2), (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 10), Color.Black, iGraphics)
-                Write(localTime.ToLongDateString(), New Font("Times New Roman", 8.0, FontStyle.Bold), New Point((Me.Size.Width / 2), (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 25), Color.Black, iGraphics)
+                Write(localTime.ToLongTimeString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point((Me.Size.Width / 2), (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 10), Color.Black, iGraphics)
+                Write(localTime.ToLongDateString(), New Font(ENGLISH_FONT, NORMAL, FontStyle.Bold), New Point((Me.Size.Width / 2), (Me.Size.Height / 2) + (gLargeClock.Height / 2) + 25), Color.Black, iGraphics)
             End If
         End If
 

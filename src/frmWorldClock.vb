@@ -137,7 +137,7 @@ Public Class frmWorldClock
 
             ' Seven pipe-separated fields, one for each day label, in the Monday-to-Sunday order
             ' passed.
-            dayDescription = "-1|-1|-1|-1|-1|-1|-1"
+            dayDescription = SELECT_DAY_STRING
             SetDayString(dayDescription, lblMonday1, lblTuesday1, lblWednesday1, lblThursday1, _
             lblFriday1, lblSaturday1, lblSunday1)
 
@@ -170,7 +170,7 @@ Public Class frmWorldClock
             cmbClock2.SelectedIndex = 0
             chkNotify2.Checked = False
 
-            dayDescription = "-1|-1|-1|-1|-1|-1|-1"
+            dayDescription = SELECT_DAY_STRING
             SetDayString(dayDescription, lblMonday2, lblTuesday2, lblWednesday2, lblThursday2, _
             lblFriday2, lblSaturday2, lblSunday2)
 
@@ -203,7 +203,7 @@ Public Class frmWorldClock
             cmbClock3.SelectedIndex = 0
             chkNotify3.Checked = False
 
-            dayDescription = "-1|-1|-1|-1|-1|-1|-1"
+            dayDescription = SELECT_DAY_STRING
             SetDayString(dayDescription, lblMonday3, lblTuesday3, lblWednesday3, lblThursday3, _
             lblFriday3, lblSaturday3, lblSunday3)
 
@@ -236,7 +236,7 @@ Public Class frmWorldClock
             cmbClock4.SelectedIndex = 0
             chkNotify4.Checked = False
 
-            dayDescription = "-1|-1|-1|-1|-1|-1|-1"
+            dayDescription = SELECT_DAY_STRING
             SetDayString(dayDescription, lblMonday4, lblTuesday4, lblWednesday4, lblThursday4, _
             lblFriday4, lblSaturday4, lblSunday4)
 
