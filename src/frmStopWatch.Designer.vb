@@ -19,7 +19,7 @@ Partial Class frmStopWatch
     Friend WithEvents lblHour As System.Windows.Forms.Label
     Friend WithEvents lblMinute As System.Windows.Forms.Label
     Friend WithEvents lblSecond As System.Windows.Forms.Label
-    Friend WithEvents lblMilliSecond As System.Windows.Forms.Label
+    Friend WithEvents lblTenthSecond As System.Windows.Forms.Label
     Friend WithEvents tmrStopWatch As System.Windows.Forms.Timer
     Friend WithEvents pnlBack As System.Windows.Forms.Panel
     Friend WithEvents mnuStopWatch As System.Windows.Forms.MainMenu
@@ -37,7 +37,7 @@ Partial Class frmStopWatch
         Me.lblHour = New System.Windows.Forms.Label()
         Me.lblMinute = New System.Windows.Forms.Label()
         Me.lblSecond = New System.Windows.Forms.Label()
-        Me.lblMilliSecond = New System.Windows.Forms.Label()
+        Me.lblTenthSecond = New System.Windows.Forms.Label()
         Me.tmrStopWatch = New System.Windows.Forms.Timer()
         Me.pnlBack = New System.Windows.Forms.Panel()
         Me.Label3 = New System.Windows.Forms.Label()
@@ -76,14 +76,14 @@ Partial Class frmStopWatch
         Me.lblSecond.Text = "60"
         Me.lblSecond.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
-        'lblMilliSecond
+        'lblTenthSecond
         '
-        Me.lblMilliSecond.Font = New System.Drawing.Font("Times New Roman", 20.0!, System.Drawing.FontStyle.Bold)
-        Me.lblMilliSecond.Location = New System.Drawing.Point(189, 19)
-        Me.lblMilliSecond.Name = "lblMilliSecond"
-        Me.lblMilliSecond.Size = New System.Drawing.Size(42, 34)
-        Me.lblMilliSecond.Text = "10"
-        Me.lblMilliSecond.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.lblTenthSecond.Font = New System.Drawing.Font("Times New Roman", 20.0!, System.Drawing.FontStyle.Bold)
+        Me.lblTenthSecond.Location = New System.Drawing.Point(189, 19)
+        Me.lblTenthSecond.Name = "lblTenthSecond"
+        Me.lblTenthSecond.Size = New System.Drawing.Size(42, 34)
+        Me.lblTenthSecond.Text = "10"
+        Me.lblTenthSecond.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
         'pnlBack
         '
@@ -93,7 +93,7 @@ Partial Class frmStopWatch
         Me.pnlBack.Controls.Add(Me.lblSecond)
         Me.pnlBack.Controls.Add(Me.lblHour)
         Me.pnlBack.Controls.Add(Me.lblMinute)
-        Me.pnlBack.Controls.Add(Me.lblMilliSecond)
+        Me.pnlBack.Controls.Add(Me.lblTenthSecond)
         Me.pnlBack.Location = New System.Drawing.Point(0, 78)
         Me.pnlBack.Name = "pnlBack"
         Me.pnlBack.Size = New System.Drawing.Size(240, 71)

@@ -18,24 +18,24 @@ Public Class frmStopWatch
     Private Shared gStartStopWatch As Boolean
 
     ''' <summary>
-    ''' MilliSecond holds tenths of a second, 0 to 9, not milliseconds.
+    ''' TenthSecond counts tenths of a second, 0 to 9.
     ''' </summary>
     Public Structure StopWatch
-        Public MilliSecond As Integer
+        Public TenthSecond As Integer
         Public Second As Integer
         Public Minute As Integer
         Public Hour As Integer
     End Structure
 
     Private Sub InitStopWatch()
-        gStopWatch.MilliSecond = 0
+        gStopWatch.TenthSecond = 0
         gStopWatch.Second = 0
         gStopWatch.Minute = 0
         gStopWatch.Hour = 0
     End Sub
 
     Private Sub ShowStopWatch()
-        lblMilliSecond.Text = gStopWatch.MilliSecond.ToString
+        lblTenthSecond.Text = gStopWatch.TenthSecond.ToString
         lblSecond.Text = gStopWatch.Second.ToString
         lblMinute.Text = gStopWatch.Minute.ToString
         lblHour.Text = gStopWatch.Hour.ToString
@@ -96,8 +96,8 @@ Public Class frmStopWatch
 
     Private Sub frmStopWatch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            lblMilliSecond.BackColor = Color.Navy
-            lblMilliSecond.ForeColor = Color.White
+            lblTenthSecond.BackColor = Color.Navy
+            lblTenthSecond.ForeColor = Color.White
 
             lblSecond.BackColor = Color.Navy
             lblSecond.ForeColor = Color.White
@@ -123,10 +123,10 @@ Public Class frmStopWatch
     ''' </summary>
     Private Sub tmrStopWatch_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrStopWatch.Tick
         Try
-            If gStopWatch.MilliSecond < 9 Then
-                gStopWatch.MilliSecond = gStopWatch.MilliSecond + 1
+            If gStopWatch.TenthSecond < 9 Then
+                gStopWatch.TenthSecond = gStopWatch.TenthSecond + 1
             Else
-                gStopWatch.MilliSecond = 0
+                gStopWatch.TenthSecond = 0
                 If gStopWatch.Second < 59 Then
                     gStopWatch.Second = gStopWatch.Second + 1
                 Else
@@ -142,7 +142,7 @@ Public Class frmStopWatch
                 End If
                 lblSecond.Text = gStopWatch.Second.ToString
             End If
-            lblMilliSecond.Text = gStopWatch.MilliSecond.ToString
+            lblTenthSecond.Text = gStopWatch.TenthSecond.ToString
         Catch ex As Exception
             ' The timer is stopped before the message box so that a failing tick does not raise
             ' the same error again on every later tick.
@@ -155,7 +155,7 @@ Public Class frmStopWatch
 
     Private Sub frmStopWatch_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Try
-            ' 배경 
+            ' Background
             SetBackGround(gEarth, New Point((Me.Width - gEarth.Width) / 2, 0), e.Graphics)
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)

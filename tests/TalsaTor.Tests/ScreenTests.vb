@@ -221,10 +221,10 @@ Public Class ScreenTests
             Invoke(lForm, "mnuStartStop_Click", lForm, EventArgs.Empty)
             Assert.False(lForm.tmrStopWatch.Enabled)
             Assert.Equal("1", lForm.lblSecond.Text)
-            Assert.Equal("2", lForm.lblMilliSecond.Text)
+            Assert.Equal("2", lForm.lblTenthSecond.Text)
             Invoke(lForm, "mnuClear_Click", lForm, EventArgs.Empty)
             Assert.Equal("0", lForm.lblSecond.Text)
-            Assert.Equal("0", lForm.lblMilliSecond.Text)
+            Assert.Equal("0", lForm.lblTenthSecond.Text)
         End Using
     End Sub
 
