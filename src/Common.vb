@@ -292,7 +292,7 @@ Public Module Common
                 ByVal iHourPen As Pen, ByVal iMinutePen As Pen, _
                 ByVal iGraphics As Graphics)
 
-    Dim lBackshad As New SolidBrush(Color.White)
+    Dim lBackShade As New SolidBrush(Color.White)
     Dim lRadian As Double
     Dim lAngle As Double
     Dim lCenter As Point
@@ -307,7 +307,7 @@ Public Module Common
     lBorderRadius = lArcRadius / 8
     ' The face is painted before the hands and the black hub after them, so the hub covers the
     ' point where the hands meet. Keep this order.
-    DrawFillCircle(lCenter, CInt(lArcRadius / 1.05), lBackshad, iGraphics)
+    DrawFillCircle(lCenter, CInt(lArcRadius / 1.05), lBackShade, iGraphics)
 
 
     ' The minute hand moves 6 degrees per minute. Subtracting from 90 turns a clockwise angle from
@@ -323,10 +323,10 @@ Public Module Common
     lPoint = GetPoint(NORTH_ANGLE - lRadian, lArcRadius / 1.3, lCenter)
     iGraphics.DrawLine(iHourPen, lCenter.X, lCenter.Y, lPoint.X, lPoint.Y)
 
-    lBackshad.Color = Color.Black
-    DrawFillCircle(lCenter, CInt(lArcRadius / 13), lBackshad, iGraphics)
+    lBackShade.Color = Color.Black
+    DrawFillCircle(lCenter, CInt(lArcRadius / 13), lBackShade, iGraphics)
 
-    lBackshad.Dispose()
+    lBackShade.Dispose()
 
   End Sub
 
@@ -339,7 +339,7 @@ Public Module Common
                 ByVal iHourPen As Pen, ByVal iMinutePen As Pen, _
                 ByVal iGraphics As System.Drawing.Graphics)
 
-        Dim lBackshad As New SolidBrush(Color.White)
+        Dim lBackShade As New SolidBrush(Color.White)
         Dim lRadian As Double
         Dim lAngle As Double
         Dim lCenter As Point
@@ -350,7 +350,7 @@ Public Module Common
         lCenter = New Point(CInt(iSize.Width / 2), CInt(iSize.Height / 2))
         lArcRadius = iClockSize.Width / 4
         lBorderRadius = lArcRadius / 8
-        DrawFillCircle(lCenter, CInt(lArcRadius / 1.05), lBackshad, iGraphics)
+        DrawFillCircle(lCenter, CInt(lArcRadius / 1.05), lBackShade, iGraphics)
 
 
         lAngle = iTime.Minute * 6
@@ -361,10 +361,10 @@ Public Module Common
         lPoint = GetPoint(NORTH_ANGLE - lRadian, lArcRadius / 1.3, lCenter)
         iGraphics.DrawLine(iHourPen, lCenter.X, lCenter.Y, lPoint.X, lPoint.Y)
 
-        lBackshad.Color = Color.Black
-        DrawFillCircle(lCenter, CInt(lArcRadius / 13), lBackshad, iGraphics)
+        lBackShade.Color = Color.Black
+        DrawFillCircle(lCenter, CInt(lArcRadius / 13), lBackShade, iGraphics)
 
-        lBackshad.Dispose()
+        lBackShade.Dispose()
 
     End Sub
     ''' <summary>
@@ -376,7 +376,7 @@ Public Module Common
                 ByVal iHourPen As Pen, ByVal iMinutePen As Pen, ByVal iSecondPen As Pen, _
                 ByVal iGraphics As Graphics)
 
-        Dim lBackshad As New SolidBrush(Color.White)
+        Dim lBackShade As New SolidBrush(Color.White)
         Dim lRadian As Double
         Dim lAngle As Double
         Dim lCenter As Point
@@ -387,7 +387,7 @@ Public Module Common
         lCenter = New Point(CInt(iPanelSize.Width / 2), CInt(iPanelSize.Height / 2))
         lArcRadius = iClockSize.Width / 4
         lBorderRadius = lArcRadius / 8
-        DrawFillCircle(lCenter, CInt(lArcRadius / 1.05), lBackshad, iGraphics)
+        DrawFillCircle(lCenter, CInt(lArcRadius / 1.05), lBackShade, iGraphics)
 
         lAngle = iTime.Minute * 6
         lPoint = GetPoint(NORTH_ANGLE - lAngle, lArcRadius / 1.1, lCenter)
@@ -401,10 +401,10 @@ Public Module Common
         lPoint = GetPoint(NORTH_ANGLE - lAngle, lArcRadius / 1.1, lCenter)
         iGraphics.DrawLine(iSecondPen, lCenter.X, lCenter.Y, lPoint.X, lPoint.Y)
 
-        lBackshad.Color = Color.Black
-        DrawFillCircle(lCenter, CInt(lArcRadius / 13), lBackshad, iGraphics)
+        lBackShade.Color = Color.Black
+        DrawFillCircle(lCenter, CInt(lArcRadius / 13), lBackShade, iGraphics)
 
-        lBackshad.Dispose()
+        lBackShade.Dispose()
 
     End Sub
 #End Region
@@ -589,14 +589,14 @@ Public Module Common
 #Region " Drawing String & Clock Hours "
     Public Function WriteString(ByVal iText As String, ByVal iFont As Font, ByVal iScreenSize As Size, ByVal iPoint As Point, ByVal iBrush As Brush, ByVal e As Graphics) As Short
         Dim lFont As System.Drawing.Font
-        Dim lstrStation As String()
+        Dim lLines As String()
         Dim lIndex As Short
 
         lFont = New Font(iFont.Name, iFont.Size, iFont.Style)
-        lstrStation = Split(iText, "|")
+        lLines = Split(iText, "|")
 
-        For lIndex = 0 To CShort(lstrStation.GetUpperBound(0))
-            e.DrawString(lstrStation(lIndex).TrimStart(), lFont, iBrush, iPoint.X, iPoint.Y)
+        For lIndex = 0 To CShort(lLines.GetUpperBound(0))
+            e.DrawString(lLines(lIndex).TrimStart(), lFont, iBrush, iPoint.X, iPoint.Y)
             iPoint.Y = iPoint.Y + SUB_HEADER
         Next
         lFont.Dispose()
@@ -610,14 +610,14 @@ Public Module Common
     Public Function WriteString(ByVal iText As String, ByVal iFont As Font, ByVal iScreenSize As Size, ByVal iPoint As Point, ByVal e As Graphics) As Short
         Dim lFont As System.Drawing.Font
         Dim lBrush As New SolidBrush(Color.Black)
-        Dim lstrStation As String()
+        Dim lLines As String()
         Dim lIndex As Short
 
         lFont = New Font(iFont.Name, iFont.Size, iFont.Style)
-        lstrStation = Split(iText, "|")
+        lLines = Split(iText, "|")
 
-        For lIndex = 0 To CShort(lstrStation.GetUpperBound(0))
-            e.DrawString(lstrStation(lIndex).TrimStart(), lFont, lBrush, iPoint.X, iPoint.Y)
+        For lIndex = 0 To CShort(lLines.GetUpperBound(0))
+            e.DrawString(lLines(lIndex).TrimStart(), lFont, lBrush, iPoint.X, iPoint.Y)
             iPoint.Y = iPoint.Y + SUB_HEADER
         Next
         lBrush.Dispose()

@@ -231,11 +231,11 @@ Public Class TimeCalculator
             ' Days 1 to 7, 8 to 14 and 15 to 21 each hold every weekday exactly once, so a match
             ' in block K is occurrence K+1. For the second Sunday of March 2024 the matches are 3
             ' Mar (K = 0) and 10 Mar (K = 1), and 10 Mar is returned.
-            Dim daysinmonth As Int16 = 0
+            Dim dayOfMonth As Int16 = 0
             For K As Int16 = 0 To 2
                 For i As Integer = 1 To DAYS_IN_WEEK
-                    daysinmonth = daysinmonth + 1
-                    Dim extractdate As Date = CType((iYear & "," & iDST.Month & "," & daysinmonth), Date)
+                    dayOfMonth = dayOfMonth + 1
+                    Dim extractdate As Date = CType((iYear & "," & iDST.Month & "," & dayOfMonth), Date)
                     If extractdate.DayOfWeek = iDST.DayofWeek Then
                         If (iDST.Day = DayOccurance(K)) Then
                             Return extractdate.ToShortDateString

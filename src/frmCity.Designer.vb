@@ -22,7 +22,7 @@ Partial Class frmCity
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents txtSetRise As System.Windows.Forms.TextBox
+    Friend WithEvents txtSunRise As System.Windows.Forms.TextBox
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents pnlBack As System.Windows.Forms.Panel
     Friend WithEvents txtLatitude As System.Windows.Forms.TextBox
@@ -63,7 +63,7 @@ Partial Class frmCity
         Me.Label11 = New System.Windows.Forms.Label
         Me.Label12 = New System.Windows.Forms.Label
         Me.Label13 = New System.Windows.Forms.Label
-        Me.txtSetRise = New System.Windows.Forms.TextBox
+        Me.txtSunRise = New System.Windows.Forms.TextBox
         Me.Label14 = New System.Windows.Forms.Label
         Me.pnlBack.SuspendLayout()
         Me.SuspendLayout()
@@ -71,7 +71,7 @@ Partial Class frmCity
         'pnlBack
         '
         Me.pnlBack.BackColor = System.Drawing.Color.White
-        Me.pnlBack.Controls.Add(Me.txtSetRise)
+        Me.pnlBack.Controls.Add(Me.txtSunRise)
         Me.pnlBack.Controls.Add(Me.Label14)
         Me.pnlBack.Controls.Add(Me.txtDSTEnd)
         Me.pnlBack.Controls.Add(Me.txtDSTStart)
@@ -324,14 +324,14 @@ Partial Class frmCity
         Me.Label13.Size = New System.Drawing.Size(55, 12)
         Me.Label13.Text = "DST"
         '
-        'txtSetRise
+        'txtSunRise
         '
-        Me.txtSetRise.Font = New System.Drawing.Font("Times New Roman", 8.25!, System.Drawing.FontStyle.Regular)
-        Me.txtSetRise.Location = New System.Drawing.Point(77, 224)
-        Me.txtSetRise.Name = "txtSetRise"
-        Me.txtSetRise.ReadOnly = True
-        Me.txtSetRise.Size = New System.Drawing.Size(154, 19)
-        Me.txtSetRise.TabIndex = 11
+        Me.txtSunRise.Font = New System.Drawing.Font("Times New Roman", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.txtSunRise.Location = New System.Drawing.Point(77, 224)
+        Me.txtSunRise.Name = "txtSunRise"
+        Me.txtSunRise.ReadOnly = True
+        Me.txtSunRise.Size = New System.Drawing.Size(154, 19)
+        Me.txtSunRise.TabIndex = 11
         '
         'Label14
         '

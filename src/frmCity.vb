@@ -89,7 +89,7 @@ Public Class frmCity
             ' instants.
             txtCurrentTime.Text = TimeCalculator.GetLocalTime(gHomeLocation, gLocation, Now())
             With TimeCalculator.GetTime(TimeCalculator.Position.SunRise, gLocation, Now())
-                txtSetRise.Text = .Time.ToShortTimeString
+                txtSunRise.Text = .Time.ToShortTimeString
             End With
             With TimeCalculator.GetTime(TimeCalculator.Position.MidDay, gLocation, Now())
                 txtMidDay.Text = .Time.ToShortTimeString
