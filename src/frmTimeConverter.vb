@@ -102,11 +102,11 @@ Public Class frmTimeConverter
 			Me.SuspendLayout()
 			' Controls are laid out against the horizontally centred background image, so this
 			' is redone whenever the form is activated.
-			Dim vDisplaySlice As New Point((Me.Width - gEarth.Width) / 2, 0)
-			cmbFunctionality.Location = New Point(vDisplaySlice.X + 2, 1)
+			Dim vOrigin As New Point((Me.Width - gEarth.Width) / 2, 0)
+			cmbFunctionality.Location = New Point(vOrigin.X + 2, 1)
 			lblDST.Location = New Point(cmbFunctionality.Location.X, cmbFunctionality.Location.Y + cmbFunctionality.Height + 2)
-			cmbCity.Location = New Point(vDisplaySlice.X + gEarth.Width - cmbCity.Width - 2, cmbFunctionality.Location.Y)
-			dtpTime.Location = New Point(vDisplaySlice.X + gEarth.Width - dtpTime.Width - 2, cmbFunctionality.Location.Y + dtpTime.Height + 1)
+			cmbCity.Location = New Point(vOrigin.X + gEarth.Width - cmbCity.Width - 2, cmbFunctionality.Location.Y)
+			dtpTime.Location = New Point(vOrigin.X + gEarth.Width - dtpTime.Width - 2, cmbFunctionality.Location.Y + dtpTime.Height + 1)
 			Me.ResumeLayout()
 		Catch ex As Exception
 			MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -188,8 +188,8 @@ Public Class frmTimeConverter
 	'================================================================================
 	Private Sub frmTimeConverter_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
 		' Drawing order matters: background, then clock face, then the converted time on top.
-		Dim vDisplaySlice As New Point((Me.Width - gEarth.Width) / 2, 0)
-		SetBackGround(gEarth, vDisplaySlice, e.Graphics)
+		Dim vOrigin As New Point((Me.Width - gEarth.Width) / 2, 0)
+		SetBackGround(gEarth, vOrigin, e.Graphics)
 		SetClock(gLargeClock, Me.Size, e.Graphics)
 		ConvertTime(e.Graphics)
 	End Sub
